@@ -1,0 +1,19 @@
+namespace VelteBex
+{
+    using System.Runtime.InteropServices;
+
+    /// <summary>
+    /// Source (event) interface: InterfaceType 2 means dispinterface-only, so the component raises
+    /// AlarmEvent through IDispatch by DispId 1.
+    /// </summary>
+    [Guid("DF53D813-057F-4936-BFE7-2067E727D1BA"), InterfaceType((short) 2), TypeLibType((short) 0x1000), ComImport]
+    public interface _ILanrorexComCtlEvents
+    {
+        /// <summary>
+        /// nCom is a byte while nControllerID is an int, unlike the byte controller ids passed to
+        /// the control interface.
+        /// </summary>
+        [DispId(1)]
+        void AlarmEvent([In] byte nCom, [In] int nControllerID, [In] int nEventType, [MarshalAs(UnmanagedType.BStr), In] string bstrDeviceID, [In] int Value);
+    }
+}
