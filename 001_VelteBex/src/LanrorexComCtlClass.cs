@@ -220,5 +220,7 @@ namespace VelteBex
     [MethodImpl(MethodImplOptions.InternalCall)]
     [DispId(44)]
     public virtual extern void ConfirmAlarm([In] byte nControllerID, out int pResult);
+
+    public virtual extern event _ILanrorexComCtlEvents_AlarmEventEventHandler AlarmEvent;
   }
 }

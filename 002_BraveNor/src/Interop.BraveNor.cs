@@ -484,6 +484,13 @@ namespace BraveNor
 		/// </summary>
 		[MethodImpl(MethodImplOptions.InternalCall), DispId(19)]
 		public virtual extern void ConfirmAlarm([In] int nControllerId, [In] int nReserved, out int pResult);
+
+		public virtual extern event _ILanrorexFireApiCtlEvents_OnFireSystemEventEventHandler OnFireSystemEvent;
+		public virtual extern event _ILanrorexFireApiCtlEvents_OnFireDeviceEventEventHandler OnFireDeviceEvent;
+		public virtual extern event _ILanrorexFireApiCtlEvents_OnFireCommandEventEventHandler OnFireCommandEvent;
+		public virtual extern event _ILanrorexFireApiCtlEvents_OnFireSyslogEventEventHandler OnFireSyslogEvent;
+		public virtual extern event _ILanrorexFireApiCtlEvents_OnBeamInformationEventEventHandler OnBeamInformationEvent;
+		public virtual extern event _ILanrorexFireApiCtlEvents_OnDeviceValueEventHandler OnDeviceValue;
 	}
 }
 

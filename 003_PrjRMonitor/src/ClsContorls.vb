@@ -76,6 +76,7 @@ Friend Class ClsCmdEvent
         RET_ReplyTimeout = 6
         RET_Rs232Error = 10
         RET_NOTCommand = 255
+        CmdRet_NoAnswer = 7
     End Enum
 End Class
 

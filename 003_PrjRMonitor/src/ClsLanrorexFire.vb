@@ -133,7 +133,7 @@ Friend Class ClsLanrorexFire
 	Public Sub New()
 		' The control must exist before any wrapper call. Its events are only raised through this
 		' WithEvents field.
-		gstapi = New BraveNor.LanrorexFireApiCtl
+		gstapi = CreateObject("BraveNor.LanrorexFireApiCtl")
 		mycount = 0
 	End Sub
 	'重置控制器

@@ -281,7 +281,7 @@ Friend Class FrmCntStatus
             End If
         End If
         For Each item In g_ControllerList
-            Dim lvitem As ListViewItem = ListView1.Items.Add("key" & item.mcntid, item.mcntid, "")
+            Dim lvitem As ListViewItem = ListView1.Items.Add("key" & item.mcntid, CStr(item.mcntid), "")
             If lvitem.SubItems.Count > 1 Then
                 lvitem.SubItems.Item(1).Text = IIf(item.mcntstat And &H80, "是", "否")
             Else

@@ -262,11 +262,11 @@ Partial Class FrmMain
         ' From here on any failure, such as a missing picture file, is skipped silently and the
         ' remaining steps still run.
         On Error Resume Next
-        Imagepic.Image = Image.FromFile(tmpzone.picpath)
+        Imagepic.Image = Image.FromFile(tmpzone.picpath.Replace("\", IO.Path.DirectorySeparatorChar))
         PicBack.BackColor = ColorTranslator.FromOle(tmpzone.BackColor)
         SetBackFrame()
         PicBack.Refresh()
-        StretchBmp(CInt(Imagepic.Image), PicBack, m_ratearr(m_rate))
+        StretchBmp(CType(Imagepic.Image, Bitmap).GetHbitmap().ToInt32(), PicBack, m_ratearr(m_rate))
         DrawDevice()
         StatusBar.Items(1).Text = "Rate:" & CStr(m_ratearr(m_rate) * 100 & "%")
         StatusBar.Items(2).Text = "Cur Zone: " & g_CurZone.name & "  "

@@ -104,7 +104,7 @@ Partial Friend Class FrmMain
 
             Dim tmpbmp As Bitmap
             If CurZone.picpath <> "" And File.Exists(CurZone.picpath) Then
-                tmpbmp = New Bitmap(CurZone.picpath)
+                tmpbmp = New Bitmap(CurZone.picpath.Replace("\", IO.Path.DirectorySeparatorChar))
             Else
                 tmpbmp = Nothing
             End If
@@ -444,7 +444,7 @@ Partial Friend Class FrmMain
             With Me
                 If m_bIsFold1 = False Then
                     m_bIsFold1 = True
-                    ImgNoteClick.Image = Image.FromFile(My.Application.Info.DirectoryPath & "\Data\Images\6.bmp")
+                    ImgNoteClick.Image = Image.FromFile((My.Application.Info.DirectoryPath & "\Data\Images\6.bmp").Replace("\", IO.Path.DirectorySeparatorChar))
                     ' Folded, the right pane takes the whole client height minus the logo, status
                     ' bar, info bar and note bar. The sum is done in twips and converted back to
                     ' pixels.
@@ -454,7 +454,7 @@ Partial Friend Class FrmMain
                     Call ResizeNote()
                 Else
                     m_bIsFold1 = False
-                    ImgNoteClick.Image = Image.FromFile(My.Application.Info.DirectoryPath & "\Data\Images\7.bmp")
+                    ImgNoteClick.Image = Image.FromFile((My.Application.Info.DirectoryPath & "\Data\Images\7.bmp").Replace("\", IO.Path.DirectorySeparatorChar))
                     ' Unfolding takes m_nFrameHeight off the pane height in twips, so
                     ' m_nFrameHeight is held in twips, not pixels.
                     PicContainerRight.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(PicContainerRight.Height) - m_nFrameHeight)

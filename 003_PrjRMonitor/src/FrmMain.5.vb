@@ -517,7 +517,7 @@ Partial Friend Class FrmMain
 
 			' If the image file is missing, FromFile throws and the Catch leaves the note panel
 			' hidden.
-			ImgNoteClick.Image = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Data\Images\7.bmp")
+			ImgNoteClick.Image = System.Drawing.Image.FromFile((My.Application.Info.DirectoryPath & "\Data\Images\7.bmp").Replace("\", IO.Path.DirectorySeparatorChar))
 			PicNote.Visible = True
 			FrameNote.Visible = True
 			' m_nFrameHeight is subtracted alongside twips values, so it is held in twips. The

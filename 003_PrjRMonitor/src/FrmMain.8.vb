@@ -50,7 +50,7 @@ Partial Friend Class FrmMain
                     ' to MAXZOOM, which is the range m_rate may index.
                     ReDim m_ratearr(MAXZOOM)
 
-                Case "Win32NT"
+                Case "Win32NT", "Unix"
                     MAXZOOM = 4
                     ReDim m_ratearr(MAXZOOM)
                 Case Else
@@ -69,7 +69,7 @@ Partial Friend Class FrmMain
 
             ' The login dialog runs only when g_login is false; cancelling it closes the form
             ' before any server connection is made.
-            If Not g_login Then
+            If Not g_login AndAlso Not LoginAuto() Then
                 FrmLogin.ShowDialog()
                 If m_bCancle Then
                     Me.Close()
@@ -156,7 +156,7 @@ Partial Friend Class FrmMain
                 ' FromFile throws and the layout steps after it are skipped.
                 If m_bIsFold = True Then
                     m_bIsFold = False
-                    Image2.Image = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Data\Images\4.bmp")
+                    Image2.Image = System.Drawing.Image.FromFile((My.Application.Info.DirectoryPath & "\Data\Images\4.bmp").Replace("\", IO.Path.DirectorySeparatorChar))
                     TreeView.Width = Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(m_nTreeWidth)
                     ResizeTree()
                     PicContainerRight.Left = Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsX(ImgTree.Left) + Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsX(ImgTree.Width))
@@ -177,7 +177,7 @@ Partial Friend Class FrmMain
 
                 Else
                     m_bIsFold = True
-                    Image2.Image = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\Data\Images\5.bmp")
+                    Image2.Image = System.Drawing.Image.FromFile((My.Application.Info.DirectoryPath & "\Data\Images\5.bmp").Replace("\", IO.Path.DirectorySeparatorChar))
                     TreeView.Width = 0
                     ResizeTree()
                     PicContainerRight.Left = Microsoft.VisualBasic.Compatibility.VB6.Support.TwipsToPixelsX(Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsX(PicTree.Left) + Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsX(PicTree.Width))

@@ -1,0 +1,15 @@
+Imports System.IO
+
+Public Class MainFormTests
+    <Fact>
+    Public Sub FrmMainConstructsWithItsResources()
+        UI.Run(Sub()
+                   Using f As New FrmMain()
+                       Assert.Equal(206, f.ImgList.Images.Count)
+                       Assert.Equal(51, f.ImageListDevIcons.Images.Count)
+                       Assert.NotNull(f.PicLogo.Image)
+                       Assert.Same(f._LabelInfo_4, f.LabelInfo(4))
+                   End Using
+               End Sub)
+    End Sub
+End Class

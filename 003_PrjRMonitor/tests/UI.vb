@@ -1,0 +1,84 @@
+Imports System.Collections.Generic
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+''' <summary>
+''' Runs the tests' steps on one UI thread, as the program runs on its own, so the program's
+''' default form instances and the control's events all live on that thread. Message boxes are
+''' answered with MessageAnswer and their texts kept in Messages; other modal forms go to
+''' DialogHandler, which fills FrmConfirm with the user's own name and password unless a test
+''' sets another.
+''' </summary>
+Public Module UI
+    Public ReadOnly Messages As New List(Of String)
+    Public MessageAnswer As DialogResult = DialogResult.OK
+    Public DialogHandler As Action(Of Form)
+    Private host As Control
+    Private busy As Boolean
+
+    Private Sub Start()
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                host = New Control()
+                                Dim handle As IntPtr = host.Handle
+                                Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler closer.Tick, AddressOf AnswerDialogs
+                                closer.Start()
+                                ready.Set()
+                                Application.Run()
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        ready.WaitOne()
+    End Sub
+
+    Public Sub Run(ByVal action As Action)
+        Dim failure As Exception = Nothing
+        If host Is Nothing Then Start()
+        host.Invoke(New MethodInvoker(Sub()
+                                          Try
+                                              action()
+                                          Catch ex As Exception
+                                              failure = ex
+                                          End Try
+                                      End Sub))
+        If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>Pumps the UI thread's messages until the condition holds or the time is up.</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal milliseconds As Integer = 10000) As Boolean
+        Dim deadline As Date = Now.AddMilliseconds(milliseconds)
+        Do
+            If condition() Then Return True
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop While Now < deadline
+        Return condition()
+    End Function
+
+    Public Sub ConfirmAsUser(ByVal f As Form)
+        Dim confirm As FrmConfirm = TryCast(f, FrmConfirm)
+        If confirm Is Nothing Then Exit Sub
+        confirm.TextUser.Text = g_username
+        confirm.TextPasswd.Text = g_passwd
+        confirm.CmdLogin.PerformClick()
+    End Sub
+
+    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        If busy Then Exit Sub
+        busy = True
+        Try
+            For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                If f.GetType().Name = "MessageBoxForm" Then
+                    Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                    f.DialogResult = MessageAnswer
+                ElseIf f.Modal Then
+                    If DialogHandler Is Nothing Then ConfirmAsUser(f) Else DialogHandler(f)
+                End If
+            Next
+        Finally
+            busy = False
+        End Try
+    End Sub
+End Module

@@ -1,0 +1,490 @@
+// Stand-in for the fire-alarm panel's COM control (ProgId "VelteBex.LanrorexComCtl").
+// The panel and its COM control are a device these machines lack, and there is no COM here, so this
+// plain class takes the control's place. It keeps what it is sent in memory, reads it back, logs the
+// commands it receives as run records, and raises AlarmEvent to the sinks advised on its own
+// connection point, which the VelteBex event provider uses just as it would use the COM object's.
+
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Runtime.InteropServices;
+using System.Runtime.InteropServices.ComTypes;
+using VelteBex;
+
+namespace StandIn
+{
+    /// <summary>
+    /// In-memory panel control. Every call before OpenLanrorexCom or after CloseLanrorexCom gives
+    /// pResult 1; IsOpened gives 1 while the port is open and 0 otherwise. Definitions are kept per
+    /// controller id and address (and loop, key group or index where the call has them).
+    /// </summary>
+    [ProgId("VelteBex.LanrorexComCtl")]
+    public class LanrorexComCtlStandIn : VelteBex.LanrorexComCtl, IConnectionPointContainer
+    {
+        /// <summary>nEventType of every AlarmEvent raised here; Value carries the device's state.</summary>
+        public const int DeviceStateEvent = 1;
+
+        private const int Done = 0;
+        private const int Failed = 1;
+
+        private bool opened;
+        private byte com;
+        private byte controller;
+        private readonly Dictionary<string, object[]> store = new Dictionary<string, object[]>();
+        private readonly Dictionary<string, byte> states = new Dictionary<string, byte>();
+        private readonly List<string[]> records = new List<string[]>();
+        private readonly AlarmConnectionPoint point;
+        private readonly _ILanrorexComCtlEvents_Event provider;
+
+        public LanrorexComCtlStandIn()
+        {
+            point = new AlarmConnectionPoint(this);
+            // As the runtime does for a COM object: the provider named by ComEventInterface gets
+            // this object as its connection point container.
+            var info = (ComEventInterfaceAttribute)Attribute.GetCustomAttribute(
+                typeof(_ILanrorexComCtlEvents_Event), typeof(ComEventInterfaceAttribute));
+            provider = (_ILanrorexComCtlEvents_Event)Activator.CreateInstance(info.EventProvider, new object[] { this });
+        }
+
+        public event _ILanrorexComCtlEvents_AlarmEventEventHandler AlarmEvent
+        {
+            add { provider.AlarmEvent += value; }
+            remove { provider.AlarmEvent -= value; }
+        }
+
+        // ---- port ----
+
+        public void OpenLanrorexCom(byte nCom, byte ControllerID, byte nProtocol, int iParam, out int pResult)
+        {
+            if (opened)
+            {
+                pResult = Failed;
+                return;
+            }
+            opened = true;
+            com = nCom;
+            controller = ControllerID;
+            pResult = Done;
+        }
+
+        public void CloseLanrorexCom(byte nCom, out int pResult)
+        {
+            if (!opened || nCom != com)
+            {
+                pResult = Failed;
+                return;
+            }
+            opened = false;
+            pResult = Done;
+        }
+
+        public void IsOpened(out int pResult)
+        {
+            pResult = opened ? 1 : 0;
+        }
+
+        // ---- commands: each becomes a run record ----
+
+        public void ResetController(byte ControllerID, out int pResult)
+        {
+            pResult = Command("Reset", "", "controller " + ControllerID);
+        }
+
+        public void ClearController(byte nControllerID, out int pResult)
+        {
+            pResult = Command("Clear", "", "controller " + nControllerID);
+        }
+
+        public void MuteController(byte nControllerID, out int pResult)
+        {
+            pResult = Command("Mute", "", "controller " + nControllerID);
+        }
+
+        public void ConfirmAlarm(byte nControllerID, out int pResult)
+        {
+            pResult = Command("Confirm", "", "controller " + nControllerID);
+        }
+
+        public void SetControllerState(byte nControllerID, byte bCanAuto, byte bCanManual, byte bCanSpurt, out int pResult)
+        {
+            pResult = Command("State", "", "controller " + nControllerID + " auto " + bCanAuto + " manual " + bCanManual + " spurt " + bCanSpurt);
+        }
+
+        public void SetControllerTime(byte nControllerID, byte Year, byte Month, byte Day, byte Hour, byte Minute, out int pResult)
+        {
+            pResult = Command("Time", "", "controller " + nControllerID + " time " + Year + "-" + Month + "-" + Day + " " + Hour + ":" + Minute);
+        }
+
+        public void SetControllerDelay(byte nControllerID, byte nDelayTime, ref int pResult)
+        {
+            pResult = Command("Delay", "", "controller " + nControllerID + " delay " + nDelayTime);
+        }
+
+        public void PrintNote(byte nType, string bstrInput, out int pResult)
+        {
+            pResult = Command("Print", "", bstrInput);
+        }
+
+        /// <summary>Keeps the state and raises AlarmEvent for the device on the opened controller.</summary>
+        public void SetDeviceState(string bstrDevice, byte chState, out int pResult)
+        {
+            pResult = Command("DeviceState", bstrDevice, "state " + chState);
+            if (pResult == Done)
+            {
+                states[bstrDevice] = chState;
+                Raise(controller, bstrDevice);
+            }
+        }
+
+        /// <summary>Raises one AlarmEvent for each device stored for the controller; nType is not used.</summary>
+        public void StartQuery(byte nControllerID, byte nType, byte Reserved, ref int pResult)
+        {
+            pResult = opened ? Done : Failed;
+            if (pResult == Done)
+            {
+                foreach (object[] device in Entries(Key("device", nControllerID)))
+                {
+                    Raise(nControllerID, (string)device[0]);
+                }
+            }
+        }
+
+        /// <summary>Records are numbered from 0 in the order received; nType is not used.</summary>
+        public void UpRunRecord(int nIndex, byte nType, ref string pRecordType, ref string pbstrOccurTime, ref string pbstrDeviceID, ref string pbstrDescription, ref int plResult)
+        {
+            if (!opened || nIndex < 0 || nIndex >= records.Count)
+            {
+                plResult = Failed;
+                return;
+            }
+            string[] r = records[nIndex];
+            pRecordType = r[0];
+            pbstrOccurTime = r[1];
+            pbstrDeviceID = r[2];
+            pbstrDescription = r[3];
+            plResult = Done;
+        }
+
+        /// <summary>Counts what is stored for the controller; the other outs are 0.</summary>
+        public void GetSystemData(byte nControllerID, out short pMachineType, out short pLinkageFlag, out short pTotalBranch, out short pTotalLoop, out short pTotalDev, out short pTotalRepeater, out short pTotalNode, out short pTotalEquNormal, out short pTotalEquGas, out short pTotalMulKz, out int pResult)
+        {
+            pMachineType = 0;
+            pLinkageFlag = 0;
+            pTotalBranch = 0;
+            pTotalEquNormal = 0;
+            pTotalEquGas = 0;
+            string devices = Key("device", nControllerID);
+            pTotalLoop = (short)store.Keys.Where(k => k.StartsWith(devices)).Select(k => k.Split('/')[2]).Distinct().Count();
+            pTotalDev = Count(devices);
+            pTotalRepeater = Count(Key("repeater", nControllerID));
+            pTotalNode = Count(Key("node", nControllerID));
+            pTotalMulKz = Count(Key("multikz", nControllerID));
+            pResult = opened ? Done : Failed;
+        }
+
+        /// <summary>Removes every definition stored for the controller; nType is not used.</summary>
+        public void ClearDefinition(byte nControllerID, byte nType, out int pResult)
+        {
+            pResult = opened ? Done : Failed;
+            if (pResult == Done)
+            {
+                foreach (string k in store.Keys.Where(k => k.Split('/')[1] == nControllerID.ToString()).ToList())
+                {
+                    store.Remove(k);
+                }
+            }
+        }
+
+        // ---- definitions: Down* stores, Up* reads back ----
+
+        public void DownDevice(byte nControllerID, byte nLoop, byte nAddress, string bstrDevice, string bstrDescription, byte nProp, byte nTrayRoad, byte nTrayNo, byte nTrayCode, out int pResult)
+        {
+            pResult = Put(Key("device", nControllerID, nLoop, nAddress), bstrDevice, bstrDescription, nProp, nTrayRoad, nTrayNo, nTrayCode);
+        }
+
+        public void UpDevice(byte nControllerID, byte nLoop, byte nAddress, out string pbstrDevice, out string pbstrDescription, out short pProp, out short pTrayRoad, out short pTrayNo, out short pTrayCode, out int pResult)
+        {
+            object[] v = Get(Key("device", nControllerID, nLoop, nAddress), out pResult);
+            pbstrDevice = (string)v?[0];
+            pbstrDescription = (string)v?[1];
+            pProp = Convert.ToInt16(v?[2]);
+            pTrayRoad = Convert.ToInt16(v?[3]);
+            pTrayNo = Convert.ToInt16(v?[4]);
+            pTrayCode = Convert.ToInt16(v?[5]);
+        }
+
+        /// <summary>The current is 0 for any stored device.</summary>
+        public void UpLDDeviceCurrent(byte nControllerID, byte nLoop, byte nAddress, ref int lCurrent, ref int pResult)
+        {
+            if (Get(Key("device", nControllerID, nLoop, nAddress), out pResult) != null)
+            {
+                lCurrent = 0;
+            }
+        }
+
+        public void DownRepeater(byte nControllerID, byte nAddress, string bstrDevice, string bstrDesption, out int pResult)
+        {
+            pResult = Put(Key("repeater", nControllerID, nAddress), bstrDevice, bstrDesption);
+        }
+
+        public void UpRepeater(byte nControllerID, byte nAddress, out string pbstrDevice, out string pbstrDesption, out int pResult)
+        {
+            object[] v = Get(Key("repeater", nControllerID, nAddress), out pResult);
+            pbstrDevice = (string)v?[0];
+            pbstrDesption = (string)v?[1];
+        }
+
+        public void DownNode(byte nControllerID, byte nAddress, string bstrDevice, string bstrDesption, out int pResult)
+        {
+            pResult = Put(Key("node", nControllerID, nAddress), bstrDevice, bstrDesption);
+        }
+
+        public void UpNode(byte nControllerID, byte nAddress, out string bstrDevice, out string bstrDesption, out int pResult)
+        {
+            object[] v = Get(Key("node", nControllerID, nAddress), out pResult);
+            bstrDevice = (string)v?[0];
+            bstrDesption = (string)v?[1];
+        }
+
+        public void DownManualKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, string bstrDeviceID, out int pResult)
+        {
+            pResult = Put(Key("manualkey", nControllerID, nLoop, nKeyGroup, nKeyAddress), bstrDeviceID);
+        }
+
+        public void UpManualKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, out string pbstrDeviceID, out int pResult)
+        {
+            pbstrDeviceID = (string)Get(Key("manualkey", nControllerID, nLoop, nKeyGroup, nKeyAddress), out pResult)?[0];
+        }
+
+        public void DownMultiKz(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, byte nProp, string bstrDeviceID, string bstrDescription, ref int pResult)
+        {
+            pResult = Put(Key("multikz", nController, nLoop, nKeyGroup, nKeyAddress), nProp, bstrDeviceID, bstrDescription);
+        }
+
+        public void UpMultiKz(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, ref short pProp, ref string pbstrDeviceID, ref string pbstrDescription, ref int pResult)
+        {
+            object[] v = Get(Key("multikz", nControllerID, nLoop, nKeyGroup, nKeyAddress), out pResult);
+            if (v != null)
+            {
+                pProp = Convert.ToInt16(v[0]);
+                pbstrDeviceID = (string)v[1];
+                pbstrDescription = (string)v[2];
+            }
+        }
+
+        public void DownTelKey(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, string bstrDeviceID, ref int pResult)
+        {
+            pResult = Put(Key("telkey", nController, nLoop, nKeyGroup, nKeyAddress), bstrDeviceID);
+        }
+
+        public void UpTelKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, ref string pbstrDeviceID, ref int pResult)
+        {
+            object[] v = Get(Key("telkey", nControllerID, nLoop, nKeyGroup, nKeyAddress), out pResult);
+            if (v != null)
+            {
+                pbstrDeviceID = (string)v[0];
+            }
+        }
+
+        public void DownBroadKey(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, string bstrDeviceID, ref int pResult)
+        {
+            pResult = Put(Key("broadkey", nController, nLoop, nKeyGroup, nKeyAddress), bstrDeviceID);
+        }
+
+        public void UpBroadKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, ref string pbstrDeviceID, ref int pResult)
+        {
+            object[] v = Get(Key("broadkey", nControllerID, nLoop, nKeyGroup, nKeyAddress), out pResult);
+            if (v != null)
+            {
+                pbstrDeviceID = (string)v[0];
+            }
+        }
+
+        public void DownZone(byte nControllerID, short nZoneNo, string bstrDescription, out int pResult)
+        {
+            pResult = Put(Key("zone", nControllerID, nZoneNo), bstrDescription);
+        }
+
+        public void UpZone(byte nControllerID, short nZoneNo, out string pbstrDescription, out int pResult)
+        {
+            pbstrDescription = (string)Get(Key("zone", nControllerID, nZoneNo), out pResult)?[0];
+        }
+
+        public void DownDevName(byte nControllerID, short nNo, string bstrDescription, out int pResult)
+        {
+            pResult = Put(Key("devname", nControllerID, nNo), bstrDescription);
+        }
+
+        public void UpDevName(byte nControllerID, short nNo, out string pbstrDescription, out int pResult)
+        {
+            pbstrDescription = (string)Get(Key("devname", nControllerID, nNo), out pResult)?[0];
+        }
+
+        /// <summary>Formulas of one type are kept in the order sent and read back by index from 0.</summary>
+        public void DownFormula(byte nControllerID, byte nType, byte nFormulaType, string bstrFormula, out int pResult)
+        {
+            string formulas = Key("formula", nControllerID, nFormulaType);
+            pResult = Put(formulas + Count(formulas) + "/", bstrFormula);
+        }
+
+        public void UpFormula(byte nControllerID, byte nFormulaType, short nIndex, out string pbstrFormula, out int pResult)
+        {
+            pbstrFormula = (string)Get(Key("formula", nControllerID, nFormulaType, nIndex), out pResult)?[0];
+        }
+
+        // Kept, with nothing to read them back.
+
+        public void DownChineseWord(byte nControllerID, string bstrWord, out int pResult)
+        {
+            pResult = Put(Key("word", nControllerID), bstrWord);
+        }
+
+        public void DownTitle(byte nControllerID, string bstrTitle, ref int lResult)
+        {
+            lResult = Put(Key("title", nControllerID), bstrTitle);
+        }
+
+        public void DownArray(byte nControllerID, byte nPos, string bstrLang, out int pResult)
+        {
+            pResult = Put(Key("array", nControllerID, nPos), bstrLang);
+        }
+
+        public void DownNote(byte nControllerID, byte nType, byte nPos, string bstrContend, out int pResult)
+        {
+            pResult = Put(Key("note", nControllerID, nType, nPos), bstrContend);
+        }
+
+        // ---- connection point container ----
+
+        public void FindConnectionPoint(ref Guid riid, out IConnectionPoint ppCP)
+        {
+            if (riid != typeof(_ILanrorexComCtlEvents).GUID)
+            {
+                throw new COMException("No connection point for this interface.", AlarmConnectionPoint.NoConnection);
+            }
+            ppCP = point;
+        }
+
+        public void EnumConnectionPoints(out IEnumConnectionPoints ppEnum)
+        {
+            throw new NotImplementedException();
+        }
+
+        // ---- helpers ----
+
+        private static string Key(string kind, byte controllerId, params int[] at)
+        {
+            return kind + "/" + controllerId + "/" + string.Concat(at.Select(a => a + "/"));
+        }
+
+        private short Count(string prefix)
+        {
+            return (short)store.Keys.Count(k => k.StartsWith(prefix));
+        }
+
+        private IEnumerable<object[]> Entries(string prefix)
+        {
+            return store.Where(e => e.Key.StartsWith(prefix)).Select(e => e.Value).ToList();
+        }
+
+        private int Put(string key, params object[] values)
+        {
+            if (!opened)
+            {
+                return Failed;
+            }
+            store[key] = values;
+            return Done;
+        }
+
+        private object[] Get(string key, out int result)
+        {
+            object[] values;
+            if (!opened || !store.TryGetValue(key, out values))
+            {
+                result = Failed;
+                return null;
+            }
+            result = Done;
+            return values;
+        }
+
+        private int Command(string type, string deviceId, string description)
+        {
+            if (!opened)
+            {
+                return Failed;
+            }
+            records.Add(new[] { type, DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss"), deviceId, description });
+            return Done;
+        }
+
+        private void Raise(int controllerId, string deviceId)
+        {
+            byte state;
+            states.TryGetValue(deviceId, out state);
+            foreach (_ILanrorexComCtlEvents sink in point.Sinks())
+            {
+                sink.AlarmEvent(com, controllerId, DeviceStateEvent, deviceId, state);
+            }
+        }
+
+        /// <summary>
+        /// The control's one connection point, for _ILanrorexComCtlEvents; it keeps the advised
+        /// sinks by cookie.
+        /// </summary>
+        private sealed class AlarmConnectionPoint : IConnectionPoint
+        {
+            internal const int NoConnection = unchecked((int)0x80040200);
+            private const int CannotConnect = unchecked((int)0x80040202);
+
+            private readonly IConnectionPointContainer container;
+            private readonly SortedDictionary<int, _ILanrorexComCtlEvents> sinks = new SortedDictionary<int, _ILanrorexComCtlEvents>();
+            private int lastCookie;
+
+            internal AlarmConnectionPoint(IConnectionPointContainer container)
+            {
+                this.container = container;
+            }
+
+            internal List<_ILanrorexComCtlEvents> Sinks()
+            {
+                return sinks.Values.ToList();
+            }
+
+            public void GetConnectionInterface(out Guid pIID)
+            {
+                pIID = typeof(_ILanrorexComCtlEvents).GUID;
+            }
+
+            public void GetConnectionPointContainer(out IConnectionPointContainer ppCPC)
+            {
+                ppCPC = container;
+            }
+
+            public void Advise(object pUnkSink, out int pdwCookie)
+            {
+                var sink = pUnkSink as _ILanrorexComCtlEvents;
+                if (sink == null)
+                {
+                    throw new COMException("The sink does not implement _ILanrorexComCtlEvents.", CannotConnect);
+                }
+                pdwCookie = ++lastCookie;
+                sinks.Add(pdwCookie, sink);
+            }
+
+            public void Unadvise(int dwCookie)
+            {
+                if (!sinks.Remove(dwCookie))
+                {
+                    throw new COMException("No sink is advised with this cookie.", NoConnection);
+                }
+            }
+
+            public void EnumConnections(out IEnumConnections ppEnum)
+            {
+                throw new NotImplementedException();
+            }
+        }
+    }
+}
