@@ -122,6 +122,13 @@ Friend Class FrmCntOpt
 	End Sub
 	
 	Private Sub FrmCntOpt_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+		Dim clscnt As ClsCntInfo
+		Dim i As Integer
+		Me.CmbControllerID.Items.Clear()
+		For i = 1 To g_ControllerList.Count
+			clscnt = CType(g_ControllerList.Item(i), ClsCntInfo)
+			Me.CmbControllerID.Items.Add(CStr(clscnt.mcntid))
+		Next i
 	End Sub
 
     Private Sub btnAddUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddUser.Click

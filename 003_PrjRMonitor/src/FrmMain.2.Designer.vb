@@ -139,6 +139,7 @@ Partial Friend Class FrmMain
 		Me.btnTime = New System.Windows.Forms.Button
 		Me.btnRecord = New System.Windows.Forms.Button
 		Me.btnStatus = New System.Windows.Forms.Button
+		Me.btnCntOpt = New System.Windows.Forms.Button
 		Me.picComm1 = New System.Windows.Forms.PictureBox
 		Me.picGard1 = New System.Windows.Forms.PictureBox
 		Me.picAction1 = New System.Windows.Forms.PictureBox
@@ -1838,6 +1839,20 @@ Partial Friend Class FrmMain
 		Me.btnStatus.Text = "Confirm"
 		Me.btnStatus.UseVisualStyleBackColor = False
 		'
+		'btnCntOpt
+		'
+		Me.btnCntOpt.BackColor = System.Drawing.SystemColors.Control
+		Me.btnCntOpt.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+		Me.btnCntOpt.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+		Me.btnCntOpt.ForeColor = System.Drawing.Color.Blue
+		Me.btnCntOpt.Location = New System.Drawing.Point(1028, 73)
+		Me.btnCntOpt.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
+		Me.btnCntOpt.Name = "btnCntOpt"
+		Me.btnCntOpt.Size = New System.Drawing.Size(60, 25)
+		Me.btnCntOpt.TabIndex = 222
+		Me.btnCntOpt.Text = "System"
+		Me.btnCntOpt.UseVisualStyleBackColor = False
+		'
 		'picComm1
 		'
 		Me.picComm1.Image = CType(resources.GetObject("picComm1.Image"), System.Drawing.Image)
@@ -1883,6 +1898,7 @@ Partial Friend Class FrmMain
 		Me.Controls.Add(Me.picAction1)
 		Me.Controls.Add(Me.picGard1)
 		Me.Controls.Add(Me.btnStatus)
+		Me.Controls.Add(Me.btnCntOpt)
 		Me.Controls.Add(Me.btnRecord)
 		Me.Controls.Add(Me.btnTime)
 		Me.Controls.Add(Me.TreeView)

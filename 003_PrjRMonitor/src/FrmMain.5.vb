@@ -332,7 +332,7 @@ Partial Friend Class FrmMain
 						FrmMsgBox.SetMsgBoxText("Panel :" & .mControllerID & "  Command:" & .mCommand & " Result:" & GetCmdMessage(.mValue))
 						' The comparison is exact, so this literal must match the command text
 						' character for character, spelling included.
-						If (.mCommand = "Set Panel stauts") And (GetCmdMessage(.mValue) = "Success") Then
+						If (.mCommand = "Set Panel stauts") And (GetCmdMessage(.mValue) = "Successful") Then
 							FrmCntStatus.SetStatus(.mControllerID)
 						End If
 					End If

@@ -492,7 +492,7 @@ Partial Friend Class FrmMain
     End Sub
 
 
-    Private Sub btnCntOpt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub btnCntOpt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnCntOpt.Click
         Try
             If m_bConfirm Then FrmConfirm.ShowDialog()
             ' The panel options dialog uses the same confirmation gate as the reset.

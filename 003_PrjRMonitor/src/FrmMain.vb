@@ -117,6 +117,7 @@ Partial Friend Class FrmMain
     Public WithEvents btnTime As System.Windows.Forms.Button
     Public WithEvents btnRecord As System.Windows.Forms.Button
     Public WithEvents btnStatus As System.Windows.Forms.Button
+    Public WithEvents btnCntOpt As System.Windows.Forms.Button
     Public WithEvents MenuItem1 As System.Windows.Forms.MenuItem
     Public WithEvents picComm1 As System.Windows.Forms.PictureBox
     Public WithEvents picGard1 As System.Windows.Forms.PictureBox
