@@ -1845,10 +1845,10 @@ Partial Friend Class FrmMain
 		Me.btnCntOpt.FlatStyle = System.Windows.Forms.FlatStyle.Flat
 		Me.btnCntOpt.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
 		Me.btnCntOpt.ForeColor = System.Drawing.Color.Blue
-		Me.btnCntOpt.Location = New System.Drawing.Point(1028, 73)
+		Me.btnCntOpt.Location = New System.Drawing.Point(578, 30)
 		Me.btnCntOpt.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
 		Me.btnCntOpt.Name = "btnCntOpt"
-		Me.btnCntOpt.Size = New System.Drawing.Size(60, 25)
+		Me.btnCntOpt.Size = New System.Drawing.Size(60, 24)
 		Me.btnCntOpt.TabIndex = 222
 		Me.btnCntOpt.Text = "System"
 		Me.btnCntOpt.UseVisualStyleBackColor = False
@@ -1952,7 +1952,6 @@ Partial Friend Class FrmMain
 		Me.RightToLeft = System.Windows.Forms.RightToLeft.No
 		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
 		Me.Text = "LanrorexGMC-M2.2 Client"
-		Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
 		Me.PicNote.ResumeLayout(False)
 		CType(Me.ImgNoteClick, System.ComponentModel.ISupportInitialize).EndInit()
 		CType(Me.ImgNote, System.ComponentModel.ISupportInitialize).EndInit()

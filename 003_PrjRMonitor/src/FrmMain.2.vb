@@ -410,6 +410,8 @@ Partial Class FrmMain
     Private Sub FrmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
             Dim bogno As String = CStr(0)
+            TimerRemote.Enabled = False
+            StopClient()
             PlaySound(bogno, 0, 0)
             g_FireApi.DisConnectToServer()
             ' A second disconnect is tried if the first one left the connection open.

@@ -310,6 +310,11 @@ Partial Friend Class FrmMain
                             FrmLogin.Close()
                             If FrmSysMsg.Visible = True Then FrmSysMsg.Close()
                             If FrmSysMsgLogin.Visible = True Then FrmSysMsgLogin.Close()
+                            If g_remotecenter <> "" Then
+                                StopClient()
+                                m_client = New SocketLibrary.Client
+                                TimerRemote.Enabled = StartClient(g_remotecenter, g_remoteport)
+                            End If
                         Case 1
                             str = "Normal disconnected"
                             g_login = False
@@ -521,6 +526,7 @@ Partial Friend Class FrmMain
         Dim username As String
         Dim passwd As String
         Dim remotecenter As String
+        Dim remoteport As String
         Dim tf As Boolean
         ip = ""
         username = ""
@@ -547,6 +553,11 @@ Partial Friend Class FrmMain
         Catch ex As Exception
             remotecenter = ""
         End Try
+        Try
+            remoteport = FileOperation.GetPrivateProfileString(My.Application.Info.DirectoryPath & "\ElecUserinfo.ini", "remoteport")
+        Catch ex As Exception
+            remoteport = ""
+        End Try
         ' Server and user name are required, while password and remote centre may be empty. The
         ' globals change only when both are present.
         If ip = "" Then
@@ -559,6 +570,7 @@ Partial Friend Class FrmMain
         If tf = True Then
             g_server = ip
             g_remotecenter = remotecenter
+            g_remoteport = Val(remoteport)
             g_username = username
             g_passwd = passwd
         End If

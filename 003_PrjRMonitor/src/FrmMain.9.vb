@@ -376,8 +376,13 @@ Partial Friend Class FrmMain
     End Sub
 
     Private Sub TimerRemote_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerRemote.Tick
-
-
+        ' The rows of a remote log query go back one "Query" message a row.
+        Do While g_SyslogRemote.Count > 0
+            Dim log As ClsSyslog = CType(g_SyslogRemote.Item(1), ClsSyslog)
+            g_SyslogRemote.Remove(1)
+            SendOtherMsg("Query", log.user & "=" & log.action & "=" & log.content & "=" & log.controller & "=" & log.atime)
+        Loop
+        g_bRemotelog = False
     End Sub
 
 #Region "socket"

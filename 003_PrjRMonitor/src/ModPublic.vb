@@ -70,6 +70,7 @@ Module ModPublic
 
     Public g_server As String
     Public g_remotecenter As String
+    Public g_remoteport As Integer
     Public g_username As String
     Public g_lastname As String
     Public g_passwd As String

@@ -1,0 +1,28 @@
+#!/bin/sh
+# Builds everything (build.sh installs what is missing), then runs every test assembly under
+# Xvfb and prints one closing line "N passed, N failed".
+cd "$(dirname "$0")"
+./build.sh || { echo "0 passed, 1 failed"; exit 1; }
+# Printing goes to CUPS' PDF printer (Mono prints only to an installed printer).
+if ! lpstat -d 2>/dev/null | grep -q PDF; then
+  (cupsd 2>/dev/null || sudo cupsd) && sleep 1
+  lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd && lpadmin -d PDF
+fi
+XUNIT=$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
+export MONO_IOMAP=all
+passed=0; failed=0
+for t in 001_VelteBex/tests/bin/Debug/net48/VelteBex.Tests.dll \
+         002_BraveNor/tests/bin/Debug/net48/BraveNor.Tests.dll \
+         003_PrjRMonitor/tests/bin/Debug/net48/PrjRMonitor.Tests.dll; do
+  out=$(cd "$(dirname "$t")" && xvfb-run -a mono "$XUNIT" "$(basename "$t")" -noshadow -parallel none 2>&1)
+  echo "$out"
+  line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
+  if [ -z "$line" ]; then failed=$((failed + 1)); continue; fi
+  total=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/')
+  bad=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+), Failed: ([0-9]+).*/\1+\2/')
+  skipped=$(echo "$line" | sed -E 's/.*Skipped: ([0-9]+).*/\1/')
+  failed=$((failed + bad))
+  passed=$((passed + total - bad - skipped))
+done
+echo "$passed passed, $failed failed"
+[ "$failed" = 0 ]
