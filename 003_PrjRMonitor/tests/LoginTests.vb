@@ -21,7 +21,6 @@ Public Class LoginTests
                                           End Sub
                        App.Forms.FrmMain.m_bCancle = True
                        App.Forms.FrmLogin.ShowDialog()
-                       UI.DialogHandler = Nothing
                        Assert.Equal("localhost:4321", g_server)
                        Assert.Equal("operator", g_username)
                        Assert.Equal("1111", g_passwd)

@@ -5,16 +5,17 @@ Imports System.Threading
 ''' <summary>
 ''' Runs the tests' steps on one UI thread, as the program runs on its own, so the program's
 ''' default form instances and the control's events all live on that thread. Message boxes are
-''' answered with MessageAnswer and their texts kept in Messages; other modal forms go to
-''' DialogHandler, which fills FrmConfirm with the user's own name and password unless a test
-''' sets another.
+''' answered with MessageAnswer and their texts kept in Messages; FrmConfirm is filled with the
+''' user's own name and password; other modal forms go to DialogHandler. A dialog being answered
+''' can open another one, which the next tick answers.
 ''' </summary>
 Public Module UI
     Public ReadOnly Messages As New List(Of String)
     Public MessageAnswer As DialogResult = DialogResult.OK
     Public DialogHandler As Action(Of Form)
     Private host As Control
-    Private busy As Boolean
+    Private ReadOnly handling As New List(Of Form)
+    Private failure As Exception
 
     Private Sub Start()
         Dim ready As New ManualResetEvent(False)
@@ -34,15 +35,17 @@ Public Module UI
     End Sub
 
     Public Sub Run(ByVal action As Action)
-        Dim failure As Exception = Nothing
         If host Is Nothing Then Start()
+        failure = Nothing
         host.Invoke(New MethodInvoker(Sub()
                                           Try
                                               action()
                                           Catch ex As Exception
-                                              failure = ex
+                                              If failure Is Nothing Then failure = ex
                                           End Try
                                       End Sub))
+        DialogHandler = Nothing
+        MessageAnswer = DialogResult.OK
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -57,28 +60,39 @@ Public Module UI
         Return condition()
     End Function
 
-    Public Sub ConfirmAsUser(ByVal f As Form)
-        Dim confirm As FrmConfirm = TryCast(f, FrmConfirm)
-        If confirm Is Nothing Then Exit Sub
+    Public Function LastMessage() As String
+        Return If(Messages.Count = 0, "", Messages(Messages.Count - 1))
+    End Function
+
+    Private Sub ConfirmAsUser(ByVal f As Form)
+        Dim confirm As FrmConfirm = CType(f, FrmConfirm)
         confirm.TextUser.Text = g_username
         confirm.TextPasswd.Text = g_passwd
         confirm.CmdLogin.PerformClick()
     End Sub
 
-    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
-        If busy Then Exit Sub
-        busy = True
+    ''' <summary>Runs apart from the timer's tick, which Mono does not raise again until it returns.</summary>
+    Private Sub Answer(ByVal f As Form)
         Try
-            For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-                If f.GetType().Name = "MessageBoxForm" Then
-                    Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                    f.DialogResult = MessageAnswer
-                ElseIf f.Modal Then
-                    If DialogHandler Is Nothing Then ConfirmAsUser(f) Else DialogHandler(f)
-                End If
-            Next
+            If TypeOf f Is FrmConfirm Then ConfirmAsUser(f) Else DialogHandler(f)
+        Catch ex As Exception
+            If failure Is Nothing Then failure = ex
+            f.Close()
         Finally
-            busy = False
+            handling.Remove(f)
         End Try
+    End Sub
+
+    Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+            If handling.Contains(f) Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                f.DialogResult = MessageAnswer
+            ElseIf f.Modal AndAlso (TypeOf f Is FrmConfirm OrElse DialogHandler IsNot Nothing) Then
+                handling.Add(f)
+                host.BeginInvoke(New MethodInvoker(Sub() Answer(f)))
+            End If
+        Next
     End Sub
 End Module

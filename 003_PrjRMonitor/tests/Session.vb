@@ -1,0 +1,103 @@
+Imports System.Collections.Generic
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+
+''' <summary>
+''' One logged-in session of the program against the server stand-in on a free loopback port,
+''' shared by the tests that need the server. ElecUserinfo.ini points the program at it, and at
+''' a listener standing for the remote center; Field types commands on the server's console.
+''' </summary>
+Friend Module Session
+    Public ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
+    Public ReadOnly ServerOutput As New List(Of String)
+    Public Port As Integer
+    Public RemoteCenter As TcpListener
+    Private server As Process
+
+    Public Function FreePort() As Integer
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        FreePort = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+    End Function
+
+    Public Sub StartServer()
+        If Port = 0 Then Port = FreePort()
+        server = New Process()
+        server.StartInfo = New ProcessStartInfo("mono", "FireServer.exe " & Path.Combine("Project", "LanrorexFireSystem.mdb") & " " & Port) With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .WorkingDirectory = Folder}
+        AddHandler server.OutputDataReceived, Sub(s, e)
+                                                  SyncLock ServerOutput
+                                                      If e.Data IsNot Nothing Then ServerOutput.Add(e.Data)
+                                                  End SyncLock
+                                              End Sub
+        server.Start()
+        server.BeginOutputReadLine()
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub(s, e) If Not server.HasExited Then server.Kill()
+        Dim deadline As Date = Now.AddSeconds(20)
+        Do Until Now > deadline OrElse ServerSaid("listening")
+            Threading.Thread.Sleep(50)
+        Loop
+    End Sub
+
+    Public Function ServerSaid(ByVal text As String) As Boolean
+        SyncLock ServerOutput
+            Return ServerOutput.Exists(Function(line) line.Contains(text))
+        End SyncLock
+    End Function
+
+    ''' <summary>Types a command on the server's console (the field side).</summary>
+    Public Sub Field(ByVal command As String)
+        server.StandardInput.WriteLine(command)
+        server.StandardInput.Flush()
+    End Sub
+
+    Public Sub StopServer()
+        Field("quit")
+        server.WaitForExit(10000)
+    End Sub
+
+    ''' <summary>Starts the server and the program and waits for the login, once.</summary>
+    Public Sub Start()
+        If g_login AndAlso Not App.Forms.FrmMain.IsDisposed AndAlso App.Forms.FrmMain.Visible Then Exit Sub
+        If server Is Nothing OrElse server.HasExited Then
+            File.Delete(Path.Combine(Folder, "Project", "LanrorexFireSystem.mdb"))
+            StartServer()
+        End If
+        If RemoteCenter Is Nothing Then
+            RemoteCenter = New TcpListener(IPAddress.Loopback, FreePort())
+            RemoteCenter.Start()
+        End If
+        File.WriteAllText(Path.Combine(Folder, "ElecUserinfo.ini"), "server=127.0.0.1:" & Port & vbCrLf & "username=admin" & vbCrLf &
+                          "passwd=123456" & vbCrLf & "remotecenter=127.0.0.1" & vbCrLf & "remoteport=" & CType(RemoteCenter.LocalEndpoint, IPEndPoint).Port & vbCrLf)
+        UI.Run(Sub()
+                   App.Forms.FrmMain.Show()
+                   Assert.True(UI.WaitFor(Function() g_login AndAlso g_Zones.Count = 3 AndAlso g_CurZone IsNot Nothing), "no login")
+               End Sub)
+    End Sub
+
+    ''' <summary>Resets both panels through the server, so every device is normal again.</summary>
+    Public Sub ResetPanels()
+        UI.Run(Sub()
+                   g_FireApi.ResetController(1)
+                   g_FireApi.ResetController(2)
+                   Assert.True(UI.WaitFor(Function() firec + faultc + isoc + startc + switchc + supervisec + otherc = 0 AndAlso g_SystemInfos.Count = 0))
+               End Sub)
+    End Sub
+
+    ''' <summary>Calls a member of the program that a user reaches through a control event.</summary>
+    Public Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Return target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
+    End Function
+
+    Public Function DeviceOf(ByVal number As String) As ClsDevice
+        For Each zone As ClsZone In g_Zones
+            For Each dev As ClsDevice In zone.devices
+                If dev.DeviceNumber = number Then Return dev
+            Next
+        Next
+        Return Nothing
+    End Function
+End Module
