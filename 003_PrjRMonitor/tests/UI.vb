@@ -32,6 +32,17 @@ Public Module UI
         t.IsBackground = True
         t.Start()
         ready.WaitOne()
+        AddHandler AppDomain.CurrentDomain.DomainUnload, AddressOf CloseForms
+    End Sub
+
+    ' Forms left to the finalizers at the end break Mono's layout code, so they are closed here.
+    Private Sub CloseForms(ByVal sender As Object, ByVal e As EventArgs)
+        host.Invoke(New MethodInvoker(Sub()
+                                          For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                                              f.Dispose()
+                                          Next
+                                          Application.ExitThread()
+                                      End Sub))
     End Sub
 
     Public Sub Run(ByVal action As Action)
