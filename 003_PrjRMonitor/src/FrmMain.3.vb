@@ -95,7 +95,7 @@ Partial Friend Class FrmMain
 
             ' The previous bitmap was disposed above, so each zone switch replaces the back buffer
             ' instead of leaking it.
-            m_bmpbk = New Bitmap(CurZone.Width * m_ratearr(m_rate) - 4, CurZone.Height * m_ratearr(m_rate))
+            m_bmpbk = New Bitmap(CInt(CurZone.Width * m_ratearr(m_rate) - 4), CInt(CurZone.Height * m_ratearr(m_rate)))
             Dim tmprec As New Rectangle(1, 0, m_bmpbk.Width, m_bmpbk.Height)
             Dim tmpg As Graphics = Graphics.FromImage(m_bmpbk)
             ' The zone background colour is filled first, so any area the plan image does not

@@ -240,7 +240,7 @@ Partial Friend Class FrmMain
     ''' All three are declared on one line as Integer, so zoom steps are whole numbers only.
     ''' </summary>
     Private Zoomx As Integer, Zoomy As Integer, MAXZOOM As Integer
-    Private m_ratearr() As Integer
+    Private m_ratearr() As Single
     Private Const MAXICOSIZE As Integer = 32    '定义整体比例控制时的最大图符大小
     Dim mmcount As Integer
 

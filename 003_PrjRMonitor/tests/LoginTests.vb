@@ -6,6 +6,7 @@ Public Class LoginTests
     <Fact>
     Public Sub OkKeepsTheLoginInTheGlobalsAndTheIniFile()
         Dim saved As String = File.ReadAllText(IniFile)
+        Dim login0() As String = {g_server, g_username, g_passwd}
         Try
             UI.Run(Sub()
                        g_server = "127.0.0.1:1234"
@@ -31,6 +32,9 @@ Public Class LoginTests
             Assert.Equal("1111", FileOperation.GetPrivateProfileString(IniFile, "passwd"))
         Finally
             File.WriteAllText(IniFile, saved)
+            g_server = login0(0)
+            g_username = login0(1)
+            g_passwd = login0(2)
         End Try
     End Sub
 

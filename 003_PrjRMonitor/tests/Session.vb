@@ -73,7 +73,14 @@ Friend Module Session
         File.WriteAllText(Path.Combine(Folder, "ElecUserinfo.ini"), "server=127.0.0.1:" & Port & vbCrLf & "username=admin" & vbCrLf &
                           "passwd=123456" & vbCrLf & "remotecenter=127.0.0.1" & vbCrLf & "remoteport=" & CType(RemoteCenter.LocalEndpoint, IPEndPoint).Port & vbCrLf)
         UI.Run(Sub()
-                   App.Forms.FrmMain.Show()
+                   If App.Forms.FrmMain.Visible Then
+                       g_server = "127.0.0.1:" & Port
+                       g_username = "admin"
+                       g_passwd = "123456"
+                       g_FireApi.ConnectToServer(g_server, g_username, g_passwd)
+                   Else
+                       App.Forms.FrmMain.Show()
+                   End If
                    Assert.True(UI.WaitFor(Function() g_login AndAlso g_Zones.Count = 3 AndAlso g_CurZone IsNot Nothing), "no login")
                End Sub)
     End Sub
