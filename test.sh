@@ -14,7 +14,7 @@ passed=0; failed=0
 for t in 001_VelteBex/tests/bin/Debug/net48/VelteBex.Tests.dll \
          002_BraveNor/tests/bin/Debug/net48/BraveNor.Tests.dll \
          003_PrjRMonitor/tests/bin/Debug/net48/PrjRMonitor.Tests.dll; do
-  out=$(cd "$(dirname "$t")" && xvfb-run -a mono "$XUNIT" "$(basename "$t")" -noshadow -parallel none 2>&1)
+  out=$(cd "$(dirname "$t")" && xvfb-run -a mono --debug "$XUNIT" "$(basename "$t")" -noshadow -parallel none 2>&1)
   echo "$out"
   line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
   if [ -z "$line" ]; then failed=$((failed + 1)); continue; fi

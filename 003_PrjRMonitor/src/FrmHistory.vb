@@ -110,6 +110,8 @@ herror:
         If Combo2.Text <> "All" Then
             If Combo1.Text <> "All" Then
                 szSql = szSql & " and action = '" & Replace(Me.Combo2.Text, "'", "''") & "'"
+            Else
+                szSql = szSql & " where action = '" & Replace(Me.Combo2.Text, "'", "''") & "'"
             End If
         End If
 
@@ -165,8 +167,9 @@ herror:
         Me.DTPicker2.CustomFormat = "yyy-MM-dd HH:mm:ss"
 
         Me.Combo1.Items.Clear()
+        Me.Combo1.Items.Add("All")
 
-        ' g_ControllerList is read from index 1. After the clear, Combo1 lists only panel ids.
+        ' g_ControllerList is read from index 1. After the clear, Combo1 lists All, then the panel ids.
         For i = 1 To g_ControllerList.Count
             clscnt = CType(g_ControllerList.Item(i), ClsCntInfo)
             Me.Combo1.Items.Add(CStr(clscnt.mcntid))

@@ -52,13 +52,14 @@ Partial Friend Class FrmMain
 					' This skips zones that lack the highest-priority active category, in the
 					' order fire, switch, fault, start, feedback, supervise, test. Reaching the
 					' current zone again ends the loop without calling SetZone.
+					Dim startZone As ClsZone = g_CurZone
 					Do
 						ClearOneBorder()
 						m_zoneindex = m_zoneindex + 1
 						If m_zoneindex > g_Zones.Count Then
 							m_zoneindex = 1
 						End If
-						If Not g_CurZone Is g_Zones.Item(m_zoneindex) Then
+						If Not startZone Is g_Zones.Item(m_zoneindex) Then
 							g_CurZone = CType(g_Zones.Item(m_zoneindex), ClsZone)
 							If firec > 0 Then
 								If g_CurZone.cfire = False Then Continue Do
@@ -79,6 +80,7 @@ Partial Friend Class FrmMain
 						End If
 						Exit Do
 					Loop
+					If startZone Is g_Zones.Item(m_zoneindex) Then g_CurZone = startZone
 				End If
 				m_splashcount = 0
 			Else

@@ -10,14 +10,14 @@ Public Class CommandTests
                    Session.Invoke(main, "BGPic_MouseDown", main.BGPic, New MouseEventArgs(MouseButtons.Left, 1, 130, 90, 0))
                    Assert.Same(dev, g_SelDev)
                    main.menuIso.PerformClick()
-                   Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_ISOLATION))
+                   Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_ISOLATION), dev.stat & " " & Session.Trace())
                    Assert.Equal(2, main.FindDevPicIndex(dev))
                    main.menuRelease.PerformClick()
-                   Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_RELEASEISO))
+                   Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_RELEASEISO), dev.stat & " " & Session.Trace())
                    main.menuStart.PerformClick()
-                   Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_START))
+                   Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_START), dev.stat & " " & Session.Trace())
                    main.menuStop.PerformClick()
-                   Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_STOP))
+                   Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_STOP), dev.stat & " " & Session.Trace())
                    UI.DialogHandler = Sub(f)
                                           Dim prop As FrmProperty = CType(f, FrmProperty)
                                           Assert.Equal("100103", prop.TextDeviceNumber.Text)
@@ -25,7 +25,7 @@ Public Class CommandTests
                                           f.Close()
                                       End Sub
                    main.menuProperty.PerformClick()
-                   Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_ISOLATION))
+                   Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_ISOLATION), dev.stat & " " & Session.Trace())
                End Sub)
     End Sub
 

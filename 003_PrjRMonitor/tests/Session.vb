@@ -24,7 +24,10 @@ Friend Module Session
     End Function
 
     Public Sub StartServer()
-        If Port = 0 Then Port = FreePort()
+        Port = FreePort()
+        SyncLock ServerOutput
+            ServerOutput.Clear()
+        End SyncLock
         server = New Process()
         server.StartInfo = New ProcessStartInfo("mono", "FireServer.exe " & Path.Combine("Project", "LanrorexFireSystem.mdb") & " " & Port) With {
             .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .WorkingDirectory = Folder}
@@ -37,14 +40,14 @@ Friend Module Session
         server.BeginOutputReadLine()
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub(s, e) If Not server.HasExited Then server.Kill()
         Dim deadline As Date = Now.AddSeconds(20)
-        Do Until Now > deadline OrElse ServerSaid("listening")
+        Do Until Now > deadline OrElse ServerSaid("listening") > 0
             Threading.Thread.Sleep(50)
         Loop
     End Sub
 
-    Public Function ServerSaid(ByVal text As String) As Boolean
+    Public Function ServerSaid(ByVal text As String) As Integer
         SyncLock ServerOutput
-            Return ServerOutput.Exists(Function(line) line.Contains(text))
+            Return ServerOutput.FindAll(Function(line) line.Contains(text)).Count
         End SyncLock
     End Function
 
@@ -53,6 +56,13 @@ Friend Module Session
         server.StandardInput.WriteLine(command)
         server.StandardInput.Flush()
     End Sub
+
+    ''' <summary>The server's last lines and the last message, for a failed wait.</summary>
+    Public Function Trace() As String
+        SyncLock ServerOutput
+            Return String.Join(" | ", ServerOutput.Skip(Math.Max(0, ServerOutput.Count - 6))) & " || " & UI.LastMessage()
+        End SyncLock
+    End Function
 
     Public Sub StopServer()
         Field("quit")
@@ -98,6 +108,13 @@ Friend Module Session
     Public Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
     End Function
+
+    ''' <summary>Chooses a file in the file dialog shown, as a user types its name and presses Save.</summary>
+    Public Sub ChooseFile(ByVal dialog As FileDialog, ByVal fileName As String)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = fileName
+        CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+    End Sub
 
     Public Function DeviceOf(ByVal number As String) As ClsDevice
         For Each zone As ClsZone In g_Zones

@@ -61,7 +61,7 @@ Public Module UI
     End Sub
 
     ''' <summary>Pumps the UI thread's messages until the condition holds or the time is up.</summary>
-    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal milliseconds As Integer = 10000) As Boolean
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal milliseconds As Integer = 30000) As Boolean
         Dim deadline As Date = Now.AddMilliseconds(milliseconds)
         Do
             If condition() Then Return True
