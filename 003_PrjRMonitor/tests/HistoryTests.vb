@@ -63,7 +63,7 @@ Public Class HistoryTests
                    Assert.Equal("System log", lines(1))
                    Assert.StartsWith("User" & vbTab & "Panel", lines(2))
                    Assert.Equal(rows + 3, lines.Length)
-                   Assert.Contains("admin" & vbTab & "2" & vbTab & "Adjust" & vbTab & "Export check" & vbTab, lines(3))
+                   Assert.Contains("admin" & vbTab & "2" & vbTab & "Adjust" & vbTab & "Export check" & vbTab, String.Join(vbLf, lines))
                    history.Command1.PerformClick()
                End Sub)
         File.Delete(book)

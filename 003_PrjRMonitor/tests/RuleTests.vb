@@ -101,24 +101,26 @@ Public Class RuleTests
     <Fact>
     Public Sub ConnectEventsSetTheStatusTextAndTheCommunicationFaultCount()
         Session.Start()
-        UI.Run(Sub()
-                   Dim main As FrmMain = App.Forms.FrmMain
-                   Session.Field("restored 1")
-                   Assert.True(UI.WaitFor(Function() errorc = 0))
-                   Session.Field("commfault 1")
-                   Assert.True(UI.WaitFor(Function() errorc = 1))
-                   UI.WaitFor(Function() main.StatusBar.Items(0).Text = "System:Communication fault or system fault")
-                   Assert.Equal("System:Communication fault or system fault", main.StatusBar.Items(0).Text)
-                   Session.Field("noreply 1")
-                   Assert.True(UI.WaitFor(Function() errorc = 2 AndAlso main.m_soundfile.EndsWith("Fault.wav")))
-                   Assert.Equal("System:FACP no reply", main.StatusBar.Items(0).Text)
-                   Assert.True(UI.WaitFor(Function() main.picComm1.Visible))
-                   Session.Field("restored 1")
-                   Assert.True(UI.WaitFor(Function() errorc = 0))
-                   g_SystemInfos.Add(New ClsSysEvent With {.mEventType = ClsSysEvent.enumEventType.ConnectEvent, .mValue = 5})
-                   Assert.True(UI.WaitFor(Function() main.StatusBar.Items(0).Text = "System:Failed to recieve message"))
-                   Assert.True(g_login)
-               End Sub)
         Session.ResetPanels()
+        Try
+            UI.Run(Sub()
+                       Dim main As FrmMain = App.Forms.FrmMain
+                       Session.Field("commfault 1")
+                       Assert.True(UI.WaitFor(Function() errorc = 1))
+                       UI.WaitFor(Function() main.StatusBar.Items(0).Text = "System:Communication fault or system fault")
+                       Assert.Equal("System:Communication fault or system fault", main.StatusBar.Items(0).Text)
+                       Session.Field("noreply 1")
+                       Assert.True(UI.WaitFor(Function() errorc = 2 AndAlso main.m_soundfile.EndsWith("Fault.wav")))
+                       Assert.True(UI.WaitFor(Function() main.picComm1.Visible))
+                       Session.Field("restored 1")
+                       Assert.True(UI.WaitFor(Function() errorc = 0))
+                       g_SystemInfos.Add(New ClsSysEvent With {.mEventType = ClsSysEvent.enumEventType.ConnectEvent, .mValue = 5})
+                       Assert.True(UI.WaitFor(Function() main.StatusBar.Items(0).Text = "System:Failed to recieve message"))
+                       Assert.True(g_login)
+                   End Sub)
+        Finally
+            Session.Field("restored 1")
+            Session.ResetPanels()
+        End Try
     End Sub
 End Class

@@ -83,6 +83,7 @@ Friend Module Session
         File.WriteAllText(Path.Combine(Folder, "ElecUserinfo.ini"), "server=127.0.0.1:" & Port & vbCrLf & "username=admin" & vbCrLf &
                           "passwd=123456" & vbCrLf & "remotecenter=127.0.0.1" & vbCrLf & "remoteport=" & CType(RemoteCenter.LocalEndpoint, IPEndPoint).Port & vbCrLf)
         UI.Run(Sub()
+                   Dim before As Object = FirstZone()
                    If App.Forms.FrmMain.Visible Then
                        g_server = "127.0.0.1:" & Port
                        g_username = "admin"
@@ -91,16 +92,25 @@ Friend Module Session
                    Else
                        App.Forms.FrmMain.Show()
                    End If
-                   Assert.True(UI.WaitFor(Function() g_login AndAlso g_Zones.Count = 3 AndAlso g_CurZone IsNot Nothing), "no login")
+                   Assert.True(UI.WaitFor(LoggedIn(before)), "no login")
                End Sub)
     End Sub
+
+    Public Function FirstZone() As Object
+        Return If(g_Zones.Count > 0, g_Zones(1), Nothing)
+    End Function
+
+    ''' <summary>Logged in, with the zones the login's download loaded anew.</summary>
+    Public Function LoggedIn(ByVal before As Object) As Func(Of Boolean)
+        Return Function() g_login AndAlso g_Zones.Count = 3 AndAlso FirstZone() IsNot before AndAlso g_CurZone IsNot Nothing AndAlso g_SystemInfos.Count = 0
+    End Function
 
     ''' <summary>Resets both panels through the server, so every device is normal again.</summary>
     Public Sub ResetPanels()
         UI.Run(Sub()
                    g_FireApi.ResetController(1)
                    g_FireApi.ResetController(2)
-                   Assert.True(UI.WaitFor(Function() firec + faultc + isoc + startc + switchc + supervisec + otherc = 0 AndAlso g_SystemInfos.Count = 0))
+                   Assert.True(UI.WaitFor(Function() firec + faultc + isoc + startc + switchc + supervisec + otherc = 0 AndAlso g_SystemInfos.Count = 0), String.Join(",", New Integer() {firec, faultc, isoc, startc, switchc, supervisec, otherc, g_SystemInfos.Count}) & " " & g_login & " " & Trace())
                End Sub)
     End Sub
 

@@ -4,10 +4,11 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs the tests' steps on one UI thread, as the program runs on its own, so the program's
-''' default form instances and the control's events all live on that thread. Message boxes are
-''' answered with MessageAnswer and their texts kept in Messages; FrmConfirm is filled with the
-''' user's own name and password; other modal forms go to DialogHandler. A dialog being answered
-''' can open another one, which the next tick answers.
+''' default form instances and the control's events all live on that thread. A step starts only
+''' when that thread's own loop goes idle, never inside one of the program's timer ticks that
+''' pumps messages. Message boxes are answered with MessageAnswer and their texts kept in
+''' Messages; FrmConfirm is filled with the user's own name and password; other modal forms go to
+''' DialogHandler. A dialog being answered can open another one, which the next tick answers.
 ''' </summary>
 Public Module UI
     Public ReadOnly Messages As New List(Of String)
@@ -15,6 +16,8 @@ Public Module UI
     Public DialogHandler As Action(Of Form)
     Private host As Control
     Private ReadOnly handling As New List(Of Form)
+    Private ReadOnly steps As New Queue(Of Action)
+    Private running As Boolean
     Private failure As Exception
 
     Private Sub Start()
@@ -25,6 +28,7 @@ Public Module UI
                                 Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
                                 AddHandler closer.Tick, AddressOf AnswerDialogs
                                 closer.Start()
+                                AddHandler Application.Idle, AddressOf RunStep
                                 ready.Set()
                                 Application.Run()
                             End Sub)
@@ -37,27 +41,49 @@ Public Module UI
 
     ' Forms left to the finalizers at the end break Mono's layout code, so they are closed here.
     Private Sub CloseForms(ByVal sender As Object, ByVal e As EventArgs)
-        host.Invoke(New MethodInvoker(Sub()
-                                          For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-                                              f.Dispose()
-                                          Next
-                                          Application.ExitThread()
-                                      End Sub))
+        Run(Sub()
+                For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                    f.Dispose()
+                Next
+            End Sub)
     End Sub
 
     Public Sub Run(ByVal action As Action)
         If host Is Nothing Then Start()
         failure = Nothing
-        host.Invoke(New MethodInvoker(Sub()
-                                          Try
-                                              action()
-                                          Catch ex As Exception
-                                              If failure Is Nothing Then failure = ex
-                                          End Try
-                                      End Sub))
+        Dim done As New ManualResetEvent(False)
+        SyncLock steps
+            steps.Enqueue(Sub()
+                              Try
+                                  action()
+                              Catch ex As Exception
+                                  If failure Is Nothing Then failure = ex
+                              Finally
+                                  done.Set()
+                              End Try
+                          End Sub)
+        End SyncLock
+        host.BeginInvoke(New MethodInvoker(Sub()
+                                           End Sub))
+        done.WaitOne()
         DialogHandler = Nothing
         MessageAnswer = DialogResult.OK
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    Private Sub RunStep(ByVal sender As Object, ByVal e As EventArgs)
+        If running Then Exit Sub
+        Dim work As Action = Nothing
+        SyncLock steps
+            If steps.Count > 0 Then work = steps.Dequeue()
+        End SyncLock
+        If work Is Nothing Then Exit Sub
+        running = True
+        Try
+            work()
+        Finally
+            running = False
+        End Try
     End Sub
 
     ''' <summary>Pumps the UI thread's messages until the condition holds or the time is up.</summary>
