@@ -1,4 +1,4 @@
-#!/bin/sh
+#!/bin/bash
 # Builds everything (build.sh installs what is missing), then runs every test assembly under
 # Xvfb and prints one closing line "N passed, N failed".
 cd "$(dirname "$0")"
@@ -14,15 +14,13 @@ passed=0; failed=0
 for t in 001_VelteBex/tests/bin/Debug/net48/VelteBex.Tests.dll \
          002_BraveNor/tests/bin/Debug/net48/BraveNor.Tests.dll \
          003_PrjRMonitor/tests/bin/Debug/net48/PrjRMonitor.Tests.dll; do
-  out=$(cd "$(dirname "$t")" && xvfb-run -a mono --debug "$XUNIT" "$(basename "$t")" -noshadow -parallel none 2>&1)
+  out=$(cd "$(dirname "$t")" && timeout 1200 xvfb-run -a mono --debug "$XUNIT" "$(basename "$t")" -noshadow -parallel none 2>&1 | grep -v "^PlaySound: ")
   echo "$out"
   line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
   if [ -z "$line" ]; then failed=$((failed + 1)); continue; fi
-  total=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/')
-  bad=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+), Failed: ([0-9]+).*/\1+\2/')
-  skipped=$(echo "$line" | sed -E 's/.*Skipped: ([0-9]+).*/\1/')
-  failed=$((failed + bad))
-  passed=$((passed + total - bad - skipped))
+  read -r total errors fails skipped <<< "$(echo "$line" | sed -E 's/.*Total: ([0-9]+), Errors: ([0-9]+), Failed: ([0-9]+), Skipped: ([0-9]+).*/\1 \2 \3 \4/')"
+  failed=$((failed + errors + fails))
+  passed=$((passed + total - errors - fails - skipped))
 done
 echo "$passed passed, $failed failed"
 [ "$failed" = 0 ]
