@@ -54,6 +54,7 @@ Public Class RemoteCenterTests
     <Fact>
     Public Sub WithoutTheRemoteCenterTheProgramRunsOn()
         Session.Start()
+        Session.ResetPanels()
         Dim port As Integer = g_remoteport
         Try
             UI.Run(Sub()
