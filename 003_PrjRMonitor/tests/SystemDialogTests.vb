@@ -92,41 +92,34 @@ Public Class SystemDialogTests
                End Sub)
     End Sub
 
-    <Fact>
-    Public Sub BackupCopiesTheServersDatabaseOrSaysItFailed()
-        Session.Start()
-        Dim database As String = Path.Combine(Session.Folder, "Project", "LanrorexFireSystem.mdb")
-        Dim backup As String = Path.Combine(Path.GetTempPath(), "backup-" & Guid.NewGuid().ToString("N"))
+    ''' <summary>Backs the database up from FrmCntOpt into the file chosen and checks what it says.</summary>
+    Private Shared Sub BackUpInto(ByVal fileName As String, ByVal said As String)
         UI.Run(Sub()
                    UI.DialogHandler = Sub(f)
                                           Dim opt As FrmCntOpt = TryCast(f, FrmCntOpt)
                                           If opt Is Nothing Then
-                                              Session.ChooseFile(App.Forms.FrmCntOpt.SaveFileDialog1, backup)
+                                              Session.ChooseFile(App.Forms.FrmCntOpt.SaveFileDialog1, fileName)
                                           Else
                                               opt.btnBkDb.PerformClick()
                                               opt.btExit.PerformClick()
                                           End If
                                       End Sub
                    App.Forms.FrmMain.btnCntOpt.PerformClick()
-                   Assert.Equal("备份数据库成功！", UI.LastMessage())
+                   Assert.Equal(said, UI.LastMessage())
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BackupCopiesTheServersDatabaseOrSaysItFailed()
+        Session.Start()
+        Dim database As String = Path.Combine(Session.Folder, "Project", "LanrorexFireSystem.mdb")
+        Dim backup As String = Path.Combine(Path.GetTempPath(), "backup-" & Guid.NewGuid().ToString("N"))
+        BackUpInto(backup, "备份数据库成功！")
         Assert.Equal(New FileInfo(database).Length, New FileInfo(backup & ".mdb").Length)
         Assert.True(UI.WaitFor(Function() Session.ServerSaid("备份数据库") > 0))
         File.Move(database, database & ".away")
         Try
-            UI.Run(Sub()
-                       UI.DialogHandler = Sub(f)
-                                              Dim opt As FrmCntOpt = TryCast(f, FrmCntOpt)
-                                              If opt Is Nothing Then
-                                                  Session.ChooseFile(App.Forms.FrmCntOpt.SaveFileDialog1, backup & "2.mdb")
-                                              Else
-                                                  opt.btnBkDb.PerformClick()
-                                                  opt.btExit.PerformClick()
-                                              End If
-                                          End Sub
-                       App.Forms.FrmMain.btnCntOpt.PerformClick()
-                       Assert.Equal("备份数据库失败！", UI.LastMessage())
-                   End Sub)
+            BackUpInto(backup & "2.mdb", "备份数据库失败！")
         Finally
             File.Move(database & ".away", database)
             File.Delete(backup & ".mdb")
