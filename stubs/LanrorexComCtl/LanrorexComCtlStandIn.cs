@@ -9,6 +9,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Runtime.InteropServices;
 using System.Runtime.InteropServices.ComTypes;
+using ComStandIn;
 using VelteBex;
 
 namespace StandIn
@@ -33,12 +34,12 @@ namespace StandIn
         private readonly Dictionary<string, object[]> store = new Dictionary<string, object[]>();
         private readonly Dictionary<string, byte> states = new Dictionary<string, byte>();
         private readonly List<string[]> records = new List<string[]>();
-        private readonly AlarmConnectionPoint point;
+        private readonly ConnectionPoint<_ILanrorexComCtlEvents> point;
         private readonly _ILanrorexComCtlEvents_Event provider;
 
         public LanrorexComCtlStandIn()
         {
-            point = new AlarmConnectionPoint(this);
+            point = new ConnectionPoint<_ILanrorexComCtlEvents>(this);
             // As the runtime does for a COM object: the provider named by ComEventInterface gets
             // this object as its connection point container.
             var info = (ComEventInterfaceAttribute)Attribute.GetCustomAttribute(
@@ -360,7 +361,7 @@ namespace StandIn
         {
             if (riid != typeof(_ILanrorexComCtlEvents).GUID)
             {
-                throw new COMException("No connection point for this interface.", AlarmConnectionPoint.NoConnection);
+                throw new COMException("No connection point for this interface.", ConnectionPoint<_ILanrorexComCtlEvents>.NoConnection);
             }
             ppCP = point;
         }
@@ -426,64 +427,6 @@ namespace StandIn
             foreach (_ILanrorexComCtlEvents sink in point.Sinks())
             {
                 sink.AlarmEvent(com, controllerId, DeviceStateEvent, deviceId, state);
-            }
-        }
-
-        /// <summary>
-        /// The control's one connection point, for _ILanrorexComCtlEvents; it keeps the advised
-        /// sinks by cookie.
-        /// </summary>
-        private sealed class AlarmConnectionPoint : IConnectionPoint
-        {
-            internal const int NoConnection = unchecked((int)0x80040200);
-            private const int CannotConnect = unchecked((int)0x80040202);
-
-            private readonly IConnectionPointContainer container;
-            private readonly SortedDictionary<int, _ILanrorexComCtlEvents> sinks = new SortedDictionary<int, _ILanrorexComCtlEvents>();
-            private int lastCookie;
-
-            internal AlarmConnectionPoint(IConnectionPointContainer container)
-            {
-                this.container = container;
-            }
-
-            internal List<_ILanrorexComCtlEvents> Sinks()
-            {
-                return sinks.Values.ToList();
-            }
-
-            public void GetConnectionInterface(out Guid pIID)
-            {
-                pIID = typeof(_ILanrorexComCtlEvents).GUID;
-            }
-
-            public void GetConnectionPointContainer(out IConnectionPointContainer ppCPC)
-            {
-                ppCPC = container;
-            }
-
-            public void Advise(object pUnkSink, out int pdwCookie)
-            {
-                var sink = pUnkSink as _ILanrorexComCtlEvents;
-                if (sink == null)
-                {
-                    throw new COMException("The sink does not implement _ILanrorexComCtlEvents.", CannotConnect);
-                }
-                pdwCookie = ++lastCookie;
-                sinks.Add(pdwCookie, sink);
-            }
-
-            public void Unadvise(int dwCookie)
-            {
-                if (!sinks.Remove(dwCookie))
-                {
-                    throw new COMException("No sink is advised with this cookie.", NoConnection);
-                }
-            }
-
-            public void EnumConnections(out IEnumConnections ppEnum)
-            {
-                throw new NotImplementedException();
             }
         }
     }

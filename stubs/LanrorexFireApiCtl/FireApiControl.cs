@@ -22,8 +22,8 @@ using System.Runtime.InteropServices;
 using System.Runtime.InteropServices.ComTypes;
 using System.Threading;
 using System.Windows.Forms;
-using CONNECTDATA = System.Runtime.InteropServices.ComTypes.CONNECTDATA;
 using BraveNor;
+using ComStandIn;
 using FireWire;
 
 namespace LanrorexFireApiCtlStandIn
@@ -40,7 +40,7 @@ namespace LanrorexFireApiCtlStandIn
         private const int ConnectTimeoutMs = 3000, DefaultPort = 9700;
 
         private readonly Control invoker;            // marshals events to the creating thread
-        private readonly EventPoint point;
+        private readonly ConnectionPoint<_ILanrorexFireApiCtlEvents> point;
         private readonly object providerGate = new object();
         private _ILanrorexFireApiCtlEvents_Event provider;
         private volatile Link link;
@@ -49,7 +49,7 @@ namespace LanrorexFireApiCtlStandIn
         {
             invoker = new Control();
             IntPtr unused = invoker.Handle;           // create the handle now, on this thread
-            point = new EventPoint(this);
+            point = new ConnectionPoint<_ILanrorexFireApiCtlEvents>(this);
         }
 
         // ------------------------------------------------------------------ ILanrorexFireApiCtl
@@ -238,75 +238,9 @@ namespace LanrorexFireApiCtlStandIn
             if (riid != typeof(_ILanrorexFireApiCtlEvents).GUID)
             {
                 ppCP = null;
-                throw new COMException("No such connection point", unchecked((int)0x80040200)); // CONNECT_E_NOCONNECTION
+                throw new COMException("No such connection point", ConnectionPoint<_ILanrorexFireApiCtlEvents>.NoConnection);
             }
             ppCP = point;
-        }
-
-        /// <summary>The connection point of _ILanrorexFireApiCtlEvents: the advised sinks by cookie.</summary>
-        private sealed class EventPoint : IConnectionPoint
-        {
-            private readonly FireApiControl owner;
-            private readonly SortedDictionary<int, _ILanrorexFireApiCtlEvents> sinks = new SortedDictionary<int, _ILanrorexFireApiCtlEvents>();
-            private int lastCookie;
-
-            public EventPoint(FireApiControl owner) { this.owner = owner; }
-
-            public _ILanrorexFireApiCtlEvents[] Sinks()
-            {
-                lock (sinks) return sinks.Values.ToArray();
-            }
-
-            public void GetConnectionInterface(out Guid pIID) { pIID = typeof(_ILanrorexFireApiCtlEvents).GUID; }
-            public void GetConnectionPointContainer(out IConnectionPointContainer ppCPC) { ppCPC = owner; }
-
-            public void Advise(object pUnkSink, out int pdwCookie)
-            {
-                var sink = pUnkSink as _ILanrorexFireApiCtlEvents;
-                if (sink == null) throw new COMException("Sink lacks the event interface", unchecked((int)0x80040202)); // CONNECT_E_CANNOTCONNECT
-                lock (sinks)
-                {
-                    pdwCookie = ++lastCookie;
-                    sinks.Add(pdwCookie, sink);
-                }
-            }
-
-            public void Unadvise(int dwCookie)
-            {
-                lock (sinks)
-                    if (!sinks.Remove(dwCookie)) throw new COMException("No such cookie", unchecked((int)0x80040200));
-            }
-
-            public void EnumConnections(out IEnumConnections ppEnum)
-            {
-                lock (sinks)
-                    ppEnum = new Connections(sinks.Select(p => new CONNECTDATA { pUnk = p.Value, dwCookie = p.Key }).ToArray(), 0);
-            }
-        }
-
-        private sealed class Connections : IEnumConnections
-        {
-            private readonly CONNECTDATA[] items;
-            private int pos;
-
-            public Connections(CONNECTDATA[] items, int pos) { this.items = items; this.pos = pos; }
-
-            public int Next(int celt, CONNECTDATA[] rgelt, IntPtr pceltFetched)
-            {
-                int n = 0;
-                while (n < celt && pos < items.Length) rgelt[n++] = items[pos++];
-                if (pceltFetched != IntPtr.Zero) Marshal.WriteInt32(pceltFetched, n);
-                return n == celt ? 0 : 1;
-            }
-
-            public int Skip(int celt)
-            {
-                pos = Math.Min(items.Length, pos + celt);
-                return pos < items.Length ? 0 : 1;
-            }
-
-            public void Reset() { pos = 0; }
-            public void Clone(out IEnumConnections ppenum) { ppenum = new Connections(items, pos); }
         }
 
         // ------------------------------------------------------------------ the link to the server
