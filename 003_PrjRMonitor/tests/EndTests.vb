@@ -1,14 +1,19 @@
 Public Class EndTests
     <Fact>
-    Public Sub LosingTheServerSaysSoAndTheProgramLogsInAgainWhenItIsBack()
+    Public Sub LosingTheServerOffersReLoginAndTheProgramLogsInByItselfWhenItIsBack()
         Session.Start()
         Session.StopServer()
         UI.Run(Sub()
-                   Assert.True(UI.WaitFor(Function() Not g_login))
-                   Assert.Equal("System:Server stopped", App.Forms.FrmMain.StatusBar.Items(0).Text)
+                   Assert.True(UI.WaitFor(Function() App.Forms.FrmSysMsgLogin.Visible))
+                   Assert.Equal("Can't connect to the server", App.Forms.FrmSysMsgLogin.msg.Text)
+                   Assert.False(g_login)
                    Assert.False(g_FireApi.IsConnected())
+                   Dim before As Object = Session.FirstZone()
+                   Session.StartServer(Session.Port)
+                   Assert.True(UI.WaitFor(Session.LoggedIn(before)), Session.Trace())
+                   Assert.Equal(1, Session.ServerSaid("admin logged in"))
+                   Assert.False(App.Forms.FrmSysMsgLogin.Visible)
                End Sub)
-        Session.Start()
     End Sub
 
     <Fact>

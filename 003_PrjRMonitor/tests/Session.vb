@@ -23,8 +23,8 @@ Friend Module Session
         probe.Stop()
     End Function
 
-    Public Sub StartServer()
-        Port = FreePort()
+    Public Sub StartServer(Optional ByVal onPort As Integer = 0)
+        Port = If(onPort = 0, FreePort(), onPort)
         SyncLock ServerOutput
             ServerOutput.Clear()
         End SyncLock

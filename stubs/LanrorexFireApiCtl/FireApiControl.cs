@@ -12,6 +12,11 @@
 // It talks to the server stand-in (stubs/FireServer) over TCP with the line protocol in Wire.cs:
 // every call is one request answered by its result code; events arrive on the same connection and
 // are read by a background thread.
+//
+// Like the control, it keeps trying to reach the server: when the link of a logged-in session drops,
+// or ConnectToServer finds no server, it tries again every few seconds with the same server, user and
+// password, raising connect event 7 for each failed try; the server's own connect event 0 tells of
+// the login. ConnectToServer and DisConnectToServer end the retrying.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -37,48 +42,71 @@ namespace LanrorexFireApiCtlStandIn
         public const int NotConnected = 4, NoReply = 6, NotSupported = -1;
         /// <summary>How long a call waits for the server's result.</summary>
         public const int CallTimeoutMs = 5000;
-        private const int ConnectTimeoutMs = 3000, DefaultPort = 9700;
+        private const int ConnectTimeoutMs = 3000, DefaultPort = 9700, RetryMs = 3000;
 
         private readonly Control invoker;            // marshals events to the creating thread
         private readonly ConnectionPoint<_ILanrorexFireApiCtlEvents> point;
         private readonly object providerGate = new object();
         private _ILanrorexFireApiCtlEvents_Event provider;
         private volatile Link link;
+        private readonly System.Windows.Forms.Timer retry = new System.Windows.Forms.Timer { Interval = RetryMs };
+        private string[] login;                       // server, user and password of the last ConnectToServer
 
         public FireApiControl()
         {
             invoker = new Control();
             IntPtr unused = invoker.Handle;           // create the handle now, on this thread
             point = new ConnectionPoint<_ILanrorexFireApiCtlEvents>(this);
+            retry.Tick += (s, e) => LogIn();
         }
 
         // ------------------------------------------------------------------ ILanrorexFireApiCtl
 
         public void ConnectToServer(string bstrServer, string bstrUserName, string bstrPassword, string bstrReserved, int lReserved, out int pResult)
         {
+            login = new[] { bstrServer, bstrUserName, bstrPassword };
+            pResult = LogIn();
+        }
+
+        /// <summary>Logs in with the last ConnectToServer's login; while the server can't be reached,
+        /// says so (connect event 7) and tries again later.</summary>
+        private int LogIn()
+        {
+            retry.Stop();
             Link old = link;
             if (old != null) old.Close();
-            Link l = Link.Open(this, bstrServer);
-            if (l == null)
+            Link l = Link.Open(this, login[0]);
+            int result = NotConnected;
+            if (l != null)
             {
-                pResult = NotConnected;
-                RaiseSystem(0, 1, 7);                 // can't connect to the server
-                return;
+                link = l;
+                result = Call("LOGIN", login[1], login[2]);
+                if (result == 0)
+                {
+                    l.LoggedIn = true;
+                    return result;
+                }
+                l.Close();
             }
-            link = l;
-            pResult = Call("LOGIN", bstrUserName, bstrPassword);
-            if (pResult == 0)
-            {
-                l.LoggedIn = true;
-                return;
-            }
-            l.Close();
-            if (pResult == NotConnected || pResult == NoReply) RaiseSystem(0, 1, 7);
             // a refused login is told by the server's own event (connect 6)
+            if (result == NotConnected || result == NoReply)
+            {
+                RaiseSystem(0, 1, 7);                 // can't connect to the server
+                retry.Start();
+            }
+            return result;
+        }
+
+        /// <summary>The link of a logged-in session dropped: try again later, unless it was ended here.</summary>
+        private void Dropped(Link l)
+        {
+            try { invoker.BeginInvoke((MethodInvoker)delegate { if (link == l && !l.ClosedHere) retry.Start(); }); }
+            catch (Exception) { }                     // disposed: nobody to tell
         }
 
         public void DisConnectToServer(out int pResult)
         {
+            retry.Stop();
             Link l = link;
             if (l != null) l.Close();
             pResult = 0;
@@ -119,11 +147,13 @@ namespace LanrorexFireApiCtlStandIn
             pResult = Call("ADDLOG", struser, straction, strcontent, strcnt);
         }
 
-        // Members no program code reaches: not supported by this stand-in.
-        public void ForceUpdateData(int nControllerId, string bstrDeviceId, int lReserved, out int pResult) { pResult = NotSupported; }
+        // Called by program code only from handlers that no control reaches: not supported by this stand-in.
         public void ClearController(int nControllerId, out int pResult) { pResult = NotSupported; }
         public void GetDeviceValue(int nControllerId, int nLoop, int nAddress, ref int pResult) { pResult = NotSupported; }
         public void ClientOperation(string strOperType, int nControllerId, int nValue, ref int pResult) { pResult = NotSupported; }
+
+        // Members no program code reaches: not supported by this stand-in.
+        public void ForceUpdateData(int nControllerId, string bstrDeviceId, int lReserved, out int pResult) { pResult = NotSupported; }
         public void DisableTaskbar(ref int pResult) { pResult = NotSupported; }
         public void DisableSystemKey(ref int pResult) { pResult = NotSupported; }
         public void PrintNote(byte nType, string bstrInput, ref int pResult) { pResult = NotSupported; }
@@ -264,6 +294,7 @@ namespace LanrorexFireApiCtlStandIn
             public volatile bool LoggedIn;
 
             public bool Up { get { return up; } }
+            public bool ClosedHere { get { return closedHere; } }
 
             private Link(FireApiControl owner, TcpClient tcp)
             {
@@ -372,8 +403,11 @@ namespace LanrorexFireApiCtlStandIn
                 up = false;
                 lock (gate) Monitor.PulseAll(gate);
                 try { tcp.Close(); } catch (Exception) { }
-                if (wasUp && !closedHere && LoggedIn && !serverSaidWhy)
-                    owner.RaiseSystem(0, 1, 2);       // disconnected by the server side
+                if (wasUp && !closedHere && LoggedIn)
+                {
+                    if (!serverSaidWhy) owner.RaiseSystem(0, 1, 2);   // disconnected by the server side
+                    owner.Dropped(this);
+                }
             }
         }
 
@@ -383,6 +417,7 @@ namespace LanrorexFireApiCtlStandIn
         /// as the runtime does when a COM object is finally released.</summary>
         public void Dispose()
         {
+            retry.Dispose();
             Link l = link;
             if (l != null) l.Close();
             IDisposable p;
