@@ -285,6 +285,9 @@ Partial Friend Class FrmMain
 					g_SystemInfos.Remove(1)
 					ProcessSysEvent(objSysEvent)
 					objSysEvent = Nothing
+					' Once an event has closed this form, the tick ends: under Mono, DoEvents would
+					' swallow the quit that closing it posts, and the program would not end.
+					If IsDisposed Then Exit Sub
 					System.Windows.Forms.Application.DoEvents()
 				Next index
 			End If

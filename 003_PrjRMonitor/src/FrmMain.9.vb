@@ -527,7 +527,9 @@ Partial Friend Class FrmMain
 
             If FrmMsgBox.Visible Then FrmMsgBox.Hide()
 
-            If FrmProperty.Visible Then FrmProperty.Hide()
+            ' Closed, not hidden: under Mono, hiding the modal Property dialog ends it but leaves
+            ' the main window disabled.
+            If FrmProperty.Visible Then FrmProperty.Close()
 
             If FrmSysMsg.Visible Then FrmSysMsg.Hide()
 

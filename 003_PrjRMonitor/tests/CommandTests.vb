@@ -18,14 +18,15 @@ Public Class CommandTests
                    Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_START), dev.stat & " " & Session.Trace())
                    main.menuStop.PerformClick()
                    Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_STOP), dev.stat & " " & Session.Trace())
+                   ' The device event that the command brings back closes the dialog.
                    UI.DialogHandler = Sub(f)
                                           Dim prop As FrmProperty = CType(f, FrmProperty)
                                           Assert.Equal("100103", prop.TextDeviceNumber.Text)
                                           prop.CmdIsolation.PerformClick()
-                                          f.Close()
                                       End Sub
                    main.menuProperty.PerformClick()
                    Assert.True(UI.WaitFor(Function() dev.stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_ISOLATION), dev.stat & " " & Session.Trace())
+                   Assert.True(main.Enabled)
                End Sub)
     End Sub
 

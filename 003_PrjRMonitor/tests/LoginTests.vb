@@ -38,15 +38,30 @@ Public Class LoginTests
         End Try
     End Sub
 
+    ''' <summary>The program runs on a thread of its own, as from its start, so that its main
+    ''' form's closing ends that thread's message loop.</summary>
     <Fact>
-    Public Sub CancelSetsTheCancelFlag()
-        UI.Run(Sub()
-                   UI.DialogHandler = Sub(f) CType(f, FrmLogin).CmdCancel.PerformClick()
-                   App.Forms.FrmMain.m_bCancle = False
-                   App.Forms.FrmLogin.ShowDialog()
-                   UI.DialogHandler = Nothing
-                   Assert.True(App.Forms.FrmMain.m_bCancle)
-                   App.Forms.FrmMain.m_bCancle = False
-               End Sub)
+    Public Sub CancelAfterARefusedLoginEndsTheProgram()
+        Session.Start()
+        Dim saved As String = File.ReadAllText(IniFile)
+        Dim program As New Threading.Thread(Sub()
+                                                g_FireApi = New ClsLanrorexFire()
+                                                FrmMain.Main()
+                                            End Sub) With {.IsBackground = True}
+        program.SetApartmentState(Threading.ApartmentState.STA)
+        Try
+            UI.Run(Sub()
+                       g_login = False
+                       App.Forms.FrmMain.Close()
+                       File.WriteAllText(IniFile, saved.Replace("passwd=123456", "passwd=wrong"))
+                       UI.DialogHandler = Sub(f) f.Invoke(New MethodInvoker(AddressOf CType(f, FrmLogin).CmdCancel.PerformClick))
+                       program.Start()
+                       Assert.True(UI.WaitFor(Function() program.Join(0)), "the program's message loop did not end")
+                       Assert.Contains("Invalid username or password", UI.Messages)
+                       g_FireApi = New ClsLanrorexFire()
+                   End Sub)
+        Finally
+            File.WriteAllText(IniFile, saved)
+        End Try
     End Sub
 End Class

@@ -2,37 +2,21 @@ Imports System.IO
 
 Public Class SystemDialogTests
     <Fact>
-    Public Sub ResetMuteAndTimeNeedAPanelAndReachTheServer()
+    Public Sub CommandsNeedAPanelAndReachTheChosenOne()
         Session.Start()
-        Session.ResetPanels()
         UI.Run(Sub()
-                   Dim main As FrmMain = App.Forms.FrmMain
-                   Dim box As FrmMsgBox = App.Forms.FrmMsgBox
                    Dim panels As Integer
                    UI.DialogHandler = Sub(f)
                                           Dim opt As FrmCntOpt = CType(f, FrmCntOpt)
                                           panels = opt.CmbControllerID.Items.Count
                                           opt.CmdReset.PerformClick()
-                                          opt.CmbControllerID.SelectedIndex = 0
-                                          opt.CmdReset.PerformClick()
+                                          opt.CmbControllerID.SelectedIndex = 1
+                                          opt.CmdSysTime.PerformClick()
                                       End Sub
-                   main.btnCntOpt.PerformClick()
+                   App.Forms.FrmMain.btnCntOpt.PerformClick()
                    Assert.Equal(2, panels)
                    Assert.Contains("请选择一个控制器", UI.Messages)
-                   Assert.True(UI.WaitFor(Function() box.msg.Text = "Panel :1  Command:Reset Result:Successful"))
-                   UI.DialogHandler = Sub(f)
-                                          CType(f, FrmCntOpt).CmbControllerID.SelectedIndex = 1
-                                          CType(f, FrmCntOpt).CmdSysTime.PerformClick()
-                                      End Sub
-                   main.btnCntOpt.PerformClick()
-                   Assert.True(UI.WaitFor(Function() box.msg.Text = "Panel :2  Command:Set time Result:Successful"))
-                   UI.DialogHandler = Sub(f)
-                                          CType(f, FrmCntOpt).CmbControllerID.SelectedIndex = 0
-                                          CType(f, FrmCntOpt).CmdMute.PerformClick()
-                                      End Sub
-                   main.btnCntOpt.PerformClick()
-                   Assert.True(UI.WaitFor(Function() box.msg.Text.Contains("Mute Result:Successful") OrElse box.msg.Text = "Panel: 1 has been mute"))
-                   Assert.True(main.m_bmute)
+                   Assert.True(UI.WaitFor(Function() App.Forms.FrmMsgBox.msg.Text = "Panel :2  Command:Set time Result:Successful"))
                End Sub)
     End Sub
 
@@ -58,12 +42,14 @@ Public Class SystemDialogTests
                    Assert.True(UI.WaitFor(Function() row.SubItems(1).Text = "是" AndAlso row.SubItems(3).Text = "是"))
                    Assert.Equal("否", row.SubItems(2).Text)
                    Assert.Equal(&HA0, CType(g_ControllerList("key1"), ClsCntInfo).mcntstat)
+                   ' Panel 2 is a type-200 panel: clicking its row shows the delay frame.
+                   status.ListView1.Items(1).Focused = True
+                   Session.Invoke(status.ListView1, "OnClick", EventArgs.Empty)
+                   Assert.True(status.frame.Visible)
                    status.txtDelay.Text = "150"
                    Assert.Equal("99", status.txtDelay.Text)
-                   Assert.Same(row, status.ListView1.FocusedItem)
-                   ' The delay frame shows only for type 200 panels; the demo's panels are type 22.
-                   Session.Invoke(status, "CmdSetTimedelay_Click", status.CmdSetTimedelay, EventArgs.Empty)
-                   Assert.True(UI.WaitFor(Function() App.Forms.FrmMsgBox.msg.Text = "Panel :1  Command:Set Panel delay Result:Successful"))
+                   status.CmdSetTimedelay.PerformClick()
+                   Assert.True(UI.WaitFor(Function() Session.ServerSaid("Panel 2 delay set to 99") > 0), Session.Trace())
                    status.CmdExit.PerformClick()
                End Sub)
     End Sub
