@@ -5,7 +5,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Runtime.InteropServices;
 using System.Runtime.InteropServices.ComTypes;
-using CONNECTDATA = System.Runtime.InteropServices.ComTypes.CONNECTDATA;
 
 namespace ComStandIn
 {
@@ -48,33 +47,7 @@ namespace ComStandIn
 
         public void EnumConnections(out IEnumConnections ppEnum)
         {
-            lock (sinks)
-                ppEnum = new Connections(sinks.Select(p => new CONNECTDATA { pUnk = p.Value, dwCookie = p.Key }).ToArray(), 0);
-        }
-
-        private sealed class Connections : IEnumConnections
-        {
-            private readonly CONNECTDATA[] items;
-            private int pos;
-
-            public Connections(CONNECTDATA[] items, int pos) { this.items = items; this.pos = pos; }
-
-            public int Next(int celt, CONNECTDATA[] rgelt, IntPtr pceltFetched)
-            {
-                int n = 0;
-                while (n < celt && pos < items.Length) rgelt[n++] = items[pos++];
-                if (pceltFetched != IntPtr.Zero) Marshal.WriteInt32(pceltFetched, n);
-                return n == celt ? 0 : 1;
-            }
-
-            public int Skip(int celt)
-            {
-                pos = Math.Min(items.Length, pos + celt);
-                return pos < items.Length ? 0 : 1;
-            }
-
-            public void Reset() { pos = 0; }
-            public void Clone(out IEnumConnections ppenum) { ppenum = new Connections(items, pos); }
+            throw new NotImplementedException();
         }
     }
 }

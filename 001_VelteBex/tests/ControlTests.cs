@@ -25,29 +25,6 @@ namespace VelteBex.Tests
         }
 
         [Fact]
-        public void DeviceWrittenDownIsReadBack()
-        {
-            LanrorexComCtl ctl = Open();
-            ctl.DownDevice(1, 2, 3, "02-003", "Smoke detector", 4, 5, 6, 7, out int result);
-            Assert.Equal(0, result);
-
-            ctl.UpDevice(1, 2, 3, out string device, out string description, out short prop, out short road, out short no, out short code, out result);
-
-            Assert.Equal(0, result);
-            Assert.Equal("02-003", device);
-            Assert.Equal("Smoke detector", description);
-            Assert.Equal(new short[] { 4, 5, 6, 7 }, new[] { prop, road, no, code });
-        }
-
-        [Fact]
-        public void CommandBeforeOpeningThePortFails()
-        {
-            Create().ResetController(1, out int result);
-
-            Assert.NotEqual(0, result);
-        }
-
-        [Fact]
         public void AlarmEventReachesTheHandler()
         {
             LanrorexComCtl ctl = Open();

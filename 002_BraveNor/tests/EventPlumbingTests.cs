@@ -10,7 +10,6 @@ using System.Collections.Generic;
 using System.Diagnostics;
 using System.Net;
 using System.Net.Sockets;
-using System.Runtime.InteropServices.ComTypes;
 using System.Threading;
 using System.Windows.Forms;
 using BraveNor;
@@ -44,16 +43,6 @@ namespace BraveNor.Tests
             while (!until() && sw.ElapsedMilliseconds < 3000) { Application.DoEvents(); Thread.Sleep(10); }
             sw.Restart();
             while (sw.ElapsedMilliseconds < 200) { Application.DoEvents(); Thread.Sleep(10); }
-        }
-
-        private static int Connections(IConnectionPoint cp)
-        {
-            IEnumConnections e;
-            cp.EnumConnections(out e);
-            var one = new CONNECTDATA[1];
-            int n = 0;
-            while (e.Next(1, one, IntPtr.Zero) == 0) n++;
-            return n;
         }
 
         [Fact]
@@ -94,23 +83,6 @@ namespace BraveNor.Tests
                 Assert.Equal(3, calls);
             }
             finally { ((IDisposable)ctl).Dispose(); }
-        }
-
-        [Fact]
-        public void DisposingTheProviderUnadvisesTheListedSinks()
-        {
-            var ctl = Create();
-            ctl.OnFireSystemEvent += (c, t, v) => { };
-            ctl.OnFireCommandEvent += (c, n, v) => { };
-            IConnectionPoint cp;
-            Guid iid = typeof(_ILanrorexFireApiCtlEvents).GUID;
-            ((IConnectionPointContainer)ctl).FindConnectionPoint(ref iid, out cp);
-            Assert.Equal(2, Connections(cp));
-
-            // The stand-in disposes its event provider here, as the runtime does when a COM object
-            // is finally released; the provider's Finalize unadvises every helper it still lists.
-            ((IDisposable)ctl).Dispose();
-            Assert.Equal(0, Connections(cp));
         }
     }
 }

@@ -67,8 +67,8 @@ Partial Friend Class FrmMain
 
             StatusBar.Items(0).Text = "System: Starting"
 
-            ' The login dialog runs only when g_login is false; cancelling it closes the form
-            ' before any server connection is made.
+            ' The login dialog runs only when g_login is false and LoginAuto finds no saved
+            ' login; cancelling it closes the form before any server connection is made.
             If Not g_login AndAlso Not LoginAuto() Then
                 FrmLogin.ShowDialog()
                 If m_bCancle Then

@@ -237,7 +237,7 @@ Partial Friend Class FrmMain
     Public m_bmpbk As System.Drawing.Bitmap       '内存中的缓冲位图
     Private m_tmpdev As ClsDevice
     ''' <summary>
-    ''' All three are declared on one line as Integer, so zoom steps are whole numbers only.
+    ''' All three are declared on one line as Integer; the rate of each zoom step is in m_ratearr.
     ''' </summary>
     Private Zoomx As Integer, Zoomy As Integer, MAXZOOM As Integer
     Private m_ratearr() As Single

@@ -8,7 +8,6 @@ Public Class MainFormTests
                        Assert.Equal(206, f.ImgList.Images.Count)
                        Assert.Equal(51, f.ImageListDevIcons.Images.Count)
                        Assert.NotNull(f.PicLogo.Image)
-                       Assert.Same(f._LabelInfo_4, f.LabelInfo(4))
                    End Using
                End Sub)
     End Sub

@@ -16,8 +16,8 @@ namespace StandIn
 {
     /// <summary>
     /// In-memory panel control. Every call before OpenLanrorexCom or after CloseLanrorexCom gives
-    /// pResult 1; IsOpened gives 1 while the port is open and 0 otherwise. Definitions are kept per
-    /// controller id and address (and loop, key group or index where the call has them).
+    /// pResult 1; IsOpened gives 1 while the port is open and 0 otherwise. Devices (by loop and
+    /// address) and zones are kept per controller id. Members that nothing calls answer -1.
     /// </summary>
     [ProgId("VelteBex.LanrorexComCtl")]
     public class LanrorexComCtlStandIn : VelteBex.LanrorexComCtl, IConnectionPointContainer
@@ -27,6 +27,7 @@ namespace StandIn
 
         private const int Done = 0;
         private const int Failed = 1;
+        private const int NotSupported = -1;
 
         private bool opened;
         private byte com;
@@ -84,46 +85,11 @@ namespace StandIn
             pResult = opened ? 1 : 0;
         }
 
-        // ---- commands: each becomes a run record ----
-
-        public void ResetController(byte ControllerID, out int pResult)
-        {
-            pResult = Command("Reset", "", "controller " + ControllerID);
-        }
-
-        public void ClearController(byte nControllerID, out int pResult)
-        {
-            pResult = Command("Clear", "", "controller " + nControllerID);
-        }
+        // ---- what the library's example calls ----
 
         public void MuteController(byte nControllerID, out int pResult)
         {
             pResult = Command("Mute", "", "controller " + nControllerID);
-        }
-
-        public void ConfirmAlarm(byte nControllerID, out int pResult)
-        {
-            pResult = Command("Confirm", "", "controller " + nControllerID);
-        }
-
-        public void SetControllerState(byte nControllerID, byte bCanAuto, byte bCanManual, byte bCanSpurt, out int pResult)
-        {
-            pResult = Command("State", "", "controller " + nControllerID + " auto " + bCanAuto + " manual " + bCanManual + " spurt " + bCanSpurt);
-        }
-
-        public void SetControllerTime(byte nControllerID, byte Year, byte Month, byte Day, byte Hour, byte Minute, out int pResult)
-        {
-            pResult = Command("Time", "", "controller " + nControllerID + " time " + Year + "-" + Month + "-" + Day + " " + Hour + ":" + Minute);
-        }
-
-        public void SetControllerDelay(byte nControllerID, byte nDelayTime, ref int pResult)
-        {
-            pResult = Command("Delay", "", "controller " + nControllerID + " delay " + nDelayTime);
-        }
-
-        public void PrintNote(byte nType, string bstrInput, out int pResult)
-        {
-            pResult = Command("Print", "", bstrInput);
         }
 
         /// <summary>Keeps the state and raises AlarmEvent for the device on the opened controller.</summary>
@@ -134,19 +100,6 @@ namespace StandIn
             {
                 states[bstrDevice] = chState;
                 Raise(controller, bstrDevice);
-            }
-        }
-
-        /// <summary>Raises one AlarmEvent for each device stored for the controller; nType is not used.</summary>
-        public void StartQuery(byte nControllerID, byte nType, byte Reserved, ref int pResult)
-        {
-            pResult = opened ? Done : Failed;
-            if (pResult == Done)
-            {
-                foreach (object[] device in Entries(Key("device", nControllerID)))
-                {
-                    Raise(nControllerID, (string)device[0]);
-                }
             }
         }
 
@@ -166,37 +119,17 @@ namespace StandIn
             plResult = Done;
         }
 
-        /// <summary>Counts what is stored for the controller; the other outs are 0.</summary>
+        /// <summary>Counts the loops and devices stored for the controller; the other outs are 0.</summary>
         public void GetSystemData(byte nControllerID, out short pMachineType, out short pLinkageFlag, out short pTotalBranch, out short pTotalLoop, out short pTotalDev, out short pTotalRepeater, out short pTotalNode, out short pTotalEquNormal, out short pTotalEquGas, out short pTotalMulKz, out int pResult)
         {
-            pMachineType = 0;
-            pLinkageFlag = 0;
-            pTotalBranch = 0;
-            pTotalEquNormal = 0;
-            pTotalEquGas = 0;
+            pMachineType = pLinkageFlag = pTotalBranch = pTotalRepeater = pTotalNode = pTotalEquNormal = pTotalEquGas = pTotalMulKz = 0;
             string devices = Key("device", nControllerID);
             pTotalLoop = (short)store.Keys.Where(k => k.StartsWith(devices)).Select(k => k.Split('/')[2]).Distinct().Count();
-            pTotalDev = Count(devices);
-            pTotalRepeater = Count(Key("repeater", nControllerID));
-            pTotalNode = Count(Key("node", nControllerID));
-            pTotalMulKz = Count(Key("multikz", nControllerID));
+            pTotalDev = (short)store.Keys.Count(k => k.StartsWith(devices));
             pResult = opened ? Done : Failed;
         }
 
-        /// <summary>Removes every definition stored for the controller; nType is not used.</summary>
-        public void ClearDefinition(byte nControllerID, byte nType, out int pResult)
-        {
-            pResult = opened ? Done : Failed;
-            if (pResult == Done)
-            {
-                foreach (string k in store.Keys.Where(k => k.Split('/')[1] == nControllerID.ToString()).ToList())
-                {
-                    store.Remove(k);
-                }
-            }
-        }
-
-        // ---- definitions: Down* stores, Up* reads back ----
+        // Definitions: Down* stores, Up* reads back.
 
         public void DownDevice(byte nControllerID, byte nLoop, byte nAddress, string bstrDevice, string bstrDescription, byte nProp, byte nTrayRoad, byte nTrayNo, byte nTrayCode, out int pResult)
         {
@@ -214,93 +147,6 @@ namespace StandIn
             pTrayCode = Convert.ToInt16(v?[5]);
         }
 
-        /// <summary>The current is 0 for any stored device.</summary>
-        public void UpLDDeviceCurrent(byte nControllerID, byte nLoop, byte nAddress, ref int lCurrent, ref int pResult)
-        {
-            if (Get(Key("device", nControllerID, nLoop, nAddress), out pResult) != null)
-            {
-                lCurrent = 0;
-            }
-        }
-
-        public void DownRepeater(byte nControllerID, byte nAddress, string bstrDevice, string bstrDesption, out int pResult)
-        {
-            pResult = Put(Key("repeater", nControllerID, nAddress), bstrDevice, bstrDesption);
-        }
-
-        public void UpRepeater(byte nControllerID, byte nAddress, out string pbstrDevice, out string pbstrDesption, out int pResult)
-        {
-            object[] v = Get(Key("repeater", nControllerID, nAddress), out pResult);
-            pbstrDevice = (string)v?[0];
-            pbstrDesption = (string)v?[1];
-        }
-
-        public void DownNode(byte nControllerID, byte nAddress, string bstrDevice, string bstrDesption, out int pResult)
-        {
-            pResult = Put(Key("node", nControllerID, nAddress), bstrDevice, bstrDesption);
-        }
-
-        public void UpNode(byte nControllerID, byte nAddress, out string bstrDevice, out string bstrDesption, out int pResult)
-        {
-            object[] v = Get(Key("node", nControllerID, nAddress), out pResult);
-            bstrDevice = (string)v?[0];
-            bstrDesption = (string)v?[1];
-        }
-
-        public void DownManualKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, string bstrDeviceID, out int pResult)
-        {
-            pResult = Put(Key("manualkey", nControllerID, nLoop, nKeyGroup, nKeyAddress), bstrDeviceID);
-        }
-
-        public void UpManualKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, out string pbstrDeviceID, out int pResult)
-        {
-            pbstrDeviceID = (string)Get(Key("manualkey", nControllerID, nLoop, nKeyGroup, nKeyAddress), out pResult)?[0];
-        }
-
-        public void DownMultiKz(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, byte nProp, string bstrDeviceID, string bstrDescription, ref int pResult)
-        {
-            pResult = Put(Key("multikz", nController, nLoop, nKeyGroup, nKeyAddress), nProp, bstrDeviceID, bstrDescription);
-        }
-
-        public void UpMultiKz(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, ref short pProp, ref string pbstrDeviceID, ref string pbstrDescription, ref int pResult)
-        {
-            object[] v = Get(Key("multikz", nControllerID, nLoop, nKeyGroup, nKeyAddress), out pResult);
-            if (v != null)
-            {
-                pProp = Convert.ToInt16(v[0]);
-                pbstrDeviceID = (string)v[1];
-                pbstrDescription = (string)v[2];
-            }
-        }
-
-        public void DownTelKey(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, string bstrDeviceID, ref int pResult)
-        {
-            pResult = Put(Key("telkey", nController, nLoop, nKeyGroup, nKeyAddress), bstrDeviceID);
-        }
-
-        public void UpTelKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, ref string pbstrDeviceID, ref int pResult)
-        {
-            object[] v = Get(Key("telkey", nControllerID, nLoop, nKeyGroup, nKeyAddress), out pResult);
-            if (v != null)
-            {
-                pbstrDeviceID = (string)v[0];
-            }
-        }
-
-        public void DownBroadKey(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, string bstrDeviceID, ref int pResult)
-        {
-            pResult = Put(Key("broadkey", nController, nLoop, nKeyGroup, nKeyAddress), bstrDeviceID);
-        }
-
-        public void UpBroadKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, ref string pbstrDeviceID, ref int pResult)
-        {
-            object[] v = Get(Key("broadkey", nControllerID, nLoop, nKeyGroup, nKeyAddress), out pResult);
-            if (v != null)
-            {
-                pbstrDeviceID = (string)v[0];
-            }
-        }
-
         public void DownZone(byte nControllerID, short nZoneNo, string bstrDescription, out int pResult)
         {
             pResult = Put(Key("zone", nControllerID, nZoneNo), bstrDescription);
@@ -311,49 +157,38 @@ namespace StandIn
             pbstrDescription = (string)Get(Key("zone", nControllerID, nZoneNo), out pResult)?[0];
         }
 
-        public void DownDevName(byte nControllerID, short nNo, string bstrDescription, out int pResult)
-        {
-            pResult = Put(Key("devname", nControllerID, nNo), bstrDescription);
-        }
+        // ---- members nothing calls: not supported by this stand-in ----
 
-        public void UpDevName(byte nControllerID, short nNo, out string pbstrDescription, out int pResult)
-        {
-            pbstrDescription = (string)Get(Key("devname", nControllerID, nNo), out pResult)?[0];
-        }
-
-        /// <summary>Formulas of one type are kept in the order sent and read back by index from 0.</summary>
-        public void DownFormula(byte nControllerID, byte nType, byte nFormulaType, string bstrFormula, out int pResult)
-        {
-            string formulas = Key("formula", nControllerID, nFormulaType);
-            pResult = Put(formulas + Count(formulas) + "/", bstrFormula);
-        }
-
-        public void UpFormula(byte nControllerID, byte nFormulaType, short nIndex, out string pbstrFormula, out int pResult)
-        {
-            pbstrFormula = (string)Get(Key("formula", nControllerID, nFormulaType, nIndex), out pResult)?[0];
-        }
-
-        // Kept, with nothing to read them back.
-
-        public void DownChineseWord(byte nControllerID, string bstrWord, out int pResult)
-        {
-            pResult = Put(Key("word", nControllerID), bstrWord);
-        }
-
-        public void DownTitle(byte nControllerID, string bstrTitle, ref int lResult)
-        {
-            lResult = Put(Key("title", nControllerID), bstrTitle);
-        }
-
-        public void DownArray(byte nControllerID, byte nPos, string bstrLang, out int pResult)
-        {
-            pResult = Put(Key("array", nControllerID, nPos), bstrLang);
-        }
-
-        public void DownNote(byte nControllerID, byte nType, byte nPos, string bstrContend, out int pResult)
-        {
-            pResult = Put(Key("note", nControllerID, nType, nPos), bstrContend);
-        }
+        public void ResetController(byte ControllerID, out int pResult) { pResult = NotSupported; }
+        public void ClearController(byte nControllerID, out int pResult) { pResult = NotSupported; }
+        public void ConfirmAlarm(byte nControllerID, out int pResult) { pResult = NotSupported; }
+        public void SetControllerState(byte nControllerID, byte bCanAuto, byte bCanManual, byte bCanSpurt, out int pResult) { pResult = NotSupported; }
+        public void SetControllerTime(byte nControllerID, byte Year, byte Month, byte Day, byte Hour, byte Minute, out int pResult) { pResult = NotSupported; }
+        public void SetControllerDelay(byte nControllerID, byte nDelayTime, ref int pResult) { pResult = NotSupported; }
+        public void PrintNote(byte nType, string bstrInput, out int pResult) { pResult = NotSupported; }
+        public void StartQuery(byte nControllerID, byte nType, byte Reserved, ref int pResult) { pResult = NotSupported; }
+        public void ClearDefinition(byte nControllerID, byte nType, out int pResult) { pResult = NotSupported; }
+        public void UpLDDeviceCurrent(byte nControllerID, byte nLoop, byte nAddress, ref int lCurrent, ref int pResult) { pResult = NotSupported; }
+        public void DownRepeater(byte nControllerID, byte nAddress, string bstrDevice, string bstrDesption, out int pResult) { pResult = NotSupported; }
+        public void UpRepeater(byte nControllerID, byte nAddress, out string pbstrDevice, out string pbstrDesption, out int pResult) { pbstrDevice = pbstrDesption = null; pResult = NotSupported; }
+        public void DownNode(byte nControllerID, byte nAddress, string bstrDevice, string bstrDesption, out int pResult) { pResult = NotSupported; }
+        public void UpNode(byte nControllerID, byte nAddress, out string bstrDevice, out string bstrDesption, out int pResult) { bstrDevice = bstrDesption = null; pResult = NotSupported; }
+        public void DownManualKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, string bstrDeviceID, out int pResult) { pResult = NotSupported; }
+        public void UpManualKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, out string pbstrDeviceID, out int pResult) { pbstrDeviceID = null; pResult = NotSupported; }
+        public void DownMultiKz(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, byte nProp, string bstrDeviceID, string bstrDescription, ref int pResult) { pResult = NotSupported; }
+        public void UpMultiKz(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, ref short pProp, ref string pbstrDeviceID, ref string pbstrDescription, ref int pResult) { pResult = NotSupported; }
+        public void DownTelKey(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, string bstrDeviceID, ref int pResult) { pResult = NotSupported; }
+        public void UpTelKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, ref string pbstrDeviceID, ref int pResult) { pResult = NotSupported; }
+        public void DownBroadKey(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, string bstrDeviceID, ref int pResult) { pResult = NotSupported; }
+        public void UpBroadKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, ref string pbstrDeviceID, ref int pResult) { pResult = NotSupported; }
+        public void DownDevName(byte nControllerID, short nNo, string bstrDescription, out int pResult) { pResult = NotSupported; }
+        public void UpDevName(byte nControllerID, short nNo, out string pbstrDescription, out int pResult) { pbstrDescription = null; pResult = NotSupported; }
+        public void DownFormula(byte nControllerID, byte nType, byte nFormulaType, string bstrFormula, out int pResult) { pResult = NotSupported; }
+        public void UpFormula(byte nControllerID, byte nFormulaType, short nIndex, out string pbstrFormula, out int pResult) { pbstrFormula = null; pResult = NotSupported; }
+        public void DownChineseWord(byte nControllerID, string bstrWord, out int pResult) { pResult = NotSupported; }
+        public void DownTitle(byte nControllerID, string bstrTitle, ref int lResult) { lResult = NotSupported; }
+        public void DownArray(byte nControllerID, byte nPos, string bstrLang, out int pResult) { pResult = NotSupported; }
+        public void DownNote(byte nControllerID, byte nType, byte nPos, string bstrContend, out int pResult) { pResult = NotSupported; }
 
         // ---- connection point container ----
 
@@ -376,16 +211,6 @@ namespace StandIn
         private static string Key(string kind, byte controllerId, params int[] at)
         {
             return kind + "/" + controllerId + "/" + string.Concat(at.Select(a => a + "/"));
-        }
-
-        private short Count(string prefix)
-        {
-            return (short)store.Keys.Count(k => k.StartsWith(prefix));
-        }
-
-        private IEnumerable<object[]> Entries(string prefix)
-        {
-            return store.Where(e => e.Key.StartsWith(prefix)).Select(e => e.Value).ToList();
         }
 
         private int Put(string key, params object[] values)
