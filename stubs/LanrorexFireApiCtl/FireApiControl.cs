@@ -100,7 +100,7 @@ namespace LanrorexFireApiCtlStandIn
         /// <summary>The link of a logged-in session dropped: try again later, unless it was ended here.</summary>
         private void Dropped(Link l)
         {
-            try { invoker.BeginInvoke((MethodInvoker)delegate { if (link == l && !l.ClosedHere) retry.Start(); }); }
+            try { invoker.BeginInvoke((MethodInvoker)delegate { if (!l.ClosedHere) retry.Start(); }); }
             catch (Exception) { }                     // disposed: nobody to tell
         }
 
