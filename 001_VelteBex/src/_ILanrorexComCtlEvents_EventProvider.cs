@@ -102,7 +102,30 @@ namespace VelteBex
 
     public void Dispose()
     {
-      // Only suppresses finalization; it releases no connection points and unadvises no sinks.
+      // Unadvises every sink still listed and releases the connection point, as removing the last
+      // handler does; like the generated providers, a failure while releasing is ignored.
+      Monitor.Enter(this);
+      try
+      {
+        if (m_ConnectionPoint != null)
+        {
+          foreach (_ILanrorexComCtlEvents_SinkHelper sinkHelper in m_aEventSinkHelpers)
+          {
+            m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+          }
+          IConnectionPoint connectionPoint = m_ConnectionPoint;
+          m_aEventSinkHelpers = null;
+          m_ConnectionPoint = null;
+          Marshal.ReleaseComObject(connectionPoint);
+        }
+      }
+      catch (Exception)
+      {
+      }
+      finally
+      {
+        Monitor.Exit(this);
+      }
       GC.SuppressFinalize(this);
     }
   }

@@ -1,4 +1,6 @@
+using System;
 using System.Collections.Generic;
+using System.Runtime.InteropServices;
 using Microsoft.VisualBasic;
 using Xunit;
 
@@ -52,6 +54,25 @@ namespace VelteBex.Tests
             ctl.AlarmEvent -= handler;
             ctl.SetDeviceState("02-003", 1, out _);
             Assert.Equal(3, calls);
+        }
+    
+        [Fact]
+        public void DisposingTheEventProviderUnadvisesItsHandlers()
+        {
+            LanrorexComCtl ctl = Open();
+            // As the runtime does for a COM object: the provider named by ComEventInterface gets the
+            // control as its connection point container.
+            var info = (ComEventInterfaceAttribute)Attribute.GetCustomAttribute(
+                typeof(_ILanrorexComCtlEvents_Event), typeof(ComEventInterfaceAttribute));
+            var provider = (_ILanrorexComCtlEvents_Event)Activator.CreateInstance(info.EventProvider, new object[] { ctl });
+            int calls = 0;
+            provider.AlarmEvent += (com, panel, type, device, value) => calls++;
+            ctl.SetDeviceState("02-003", 1, out _);
+            Assert.Equal(1, calls);
+
+            ((IDisposable)provider).Dispose();
+            ctl.SetDeviceState("02-003", 1, out _);
+            Assert.Equal(1, calls);
         }
     }
 }

@@ -28,9 +28,9 @@ Friend Class ClsQueue
         mpoint = 0
     End Sub
     Sub movenext()
-        ' Point can reach Count, one past the last stored entry, before it wraps to 0. With 3
-        ' items it runs 0, 1, 2, 3, 0.
-        If mpoint + 1 <= mCount Then
+        ' Point stays below Count and wraps to 0 after the last stored entry. With 3 items it
+        ' runs 0, 1, 2, 0.
+        If mpoint + 1 < mCount Then
             mpoint = mpoint + 1
         Else
             mpoint = 0

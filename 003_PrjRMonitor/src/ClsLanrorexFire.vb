@@ -325,8 +325,8 @@ Friend Class ClsLanrorexFire
 				.mDescript = bstrDescription
 				.mValue = nDevProperty
 				' The first two characters of the type name are taken as the type id. A shorter
-				' name gives the whole name.
-				.mdevicetypeid = Left(bstrDeviceTypeName, 2)
+				' name gives the whole name, and a name that starts with no number gives 0.
+				.mdevicetypeid = Val(Left(bstrDeviceTypeName, 2))
 				.mdevtypename = bstrDeviceTypeName
 			End With
 		Catch ex As Exception

@@ -34,9 +34,9 @@ Module FileOperation
                 If iniAllRow(iPos).IndexOf("=") > 0 Then
                     If iniAllRow(iPos).Split("=")(0).Trim() = iniSection Then
                         hasSection = True
-                        ' Only the text between the first and second "=" is returned. For
-                        ' "port=80=x" the result is "80".
-                        strReturn = iniAllRow(iPos).Split("=")(1).Trim()
+                        ' The whole text after the first "=" is returned. For "port=80=x" the
+                        ' result is "80=x".
+                        strReturn = iniAllRow(iPos).Substring(iniAllRow(iPos).IndexOf("=") + 1).Trim()
                         Exit For
                     End If
                 End If
@@ -56,7 +56,7 @@ Module FileOperation
 
     ''' <summary>
     ''' Sets every line whose key matches iniSection to iniValue. If no key matches, a new line is
-    ''' appended. A missing file shows a message and writes nothing. Errors are swallowed silently.
+    ''' appended. Lines end in CR LF. A missing file or a failed write shows a message.
     ''' </summary>
     Public Sub WritePrivateProfileString(ByVal iniFile As String, ByVal iniSection As String, ByVal iniValue As String)
         '定义变量
@@ -78,7 +78,7 @@ Module FileOperation
             srStreamR = New StreamReader(iniFile)
             srAll = srStreamR.ReadToEnd()
             '获取所有行
-            iniAllRow = srAll.Split(Chr(13))
+            iniAllRow = srAll.TrimEnd(vbCr, vbLf).Split(New String() {vbCrLf, vbCr, vbLf}, StringSplitOptions.None)
             iLen = UBound(iniAllRow)
             iniNewContent = ""
             hasSection = False
@@ -88,19 +88,19 @@ Module FileOperation
                 If iniAllRow(i).IndexOf("=") > 0 Then
                     If iniAllRow(i).Split("=")(0).Trim() = iniSection Then
                         hasSection = True
-                        iniNewContent &= iniAllRow(i).Split("=")(0).Trim() & "=" & iniValue & Chr(13)
+                        iniNewContent &= iniAllRow(i).Split("=")(0).Trim() & "=" & iniValue & vbCrLf
                     Else
-                        ' Other key lines are rewritten trimmed, and anything after a second "="
-                        ' is dropped. For " a = b=c" the output is "a=b".
-                        iniNewContent &= iniAllRow(i).Split("=")(0).Trim() & "=" & iniAllRow(i).Split("=")(1).Trim() & Chr(13)
+                        ' Other key lines are rewritten trimmed, with their whole value. For
+                        ' " a = b=c" the output is "a=b=c".
+                        iniNewContent &= iniAllRow(i).Split("=")(0).Trim() & "=" & iniAllRow(i).Substring(iniAllRow(i).IndexOf("=") + 1).Trim() & vbCrLf
                     End If
                 Else
                     ' Lines without "=", or starting with "=", are copied back unchanged.
-                    iniNewContent &= iniAllRow(i) & Chr(13)
+                    iniNewContent &= iniAllRow(i) & vbCrLf
                 End If
             Next i
             If hasSection = False Then
-                iniNewContent &= iniSection & "=" & iniValue & Chr(13)
+                iniNewContent &= iniSection & "=" & iniValue & vbCrLf
             End If
             ' The reader is closed before the writer opens the same path for overwrite.
             srStreamR.Close()
@@ -109,6 +109,7 @@ Module FileOperation
             srStreamW.Write(iniNewContent)
             srStreamW.Close()
         Catch e As Exception
+            MsgBox(e.Message, MsgBoxStyle.OkOnly, "提示")
         End Try
     End Sub
 End Module

@@ -82,7 +82,9 @@ Friend Class FrmCntOpt
 		
 		If FrmMain.m_bconfirmok = True Then
 			On Error Resume Next ' call reset controller
-			g_FireApi.ResetController(CByte(CmbControllerID.Text))
+			' A failed call, or a panel id that is no byte, leaves sent False and is told.
+			Dim sent As Boolean = g_FireApi.ResetController(CByte(CmbControllerID.Text))
+			If Not sent Then MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
 		End If
 		
 		Me.Close()
@@ -109,10 +111,10 @@ Friend Class FrmCntOpt
 		
 		If FrmMain.m_bconfirmok = True Then
 			On Error Resume Next ' call setfiresystime()
-			g_FireApi.SetFireSystemTime(CByte(CmbControllerID.Text))
+			Dim sent As Boolean = g_FireApi.SetFireSystemTime(CByte(CmbControllerID.Text))
 			
-			' Restarts the main form's time counter after the clock is set.
-			FrmMain.timecount = 0
+			' Restarts the main form's time counter after the clock is set; a failure is told.
+			If sent Then FrmMain.timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
 		End If
 		Me.Close()
 	End Sub
@@ -159,8 +161,7 @@ Friend Class FrmCntOpt
                     Exit Sub
                 End If
                 ' The old session is closed and the login flags are cleared before reconnecting.
-                ' If ConnectToServer returns False, the client stays disconnected and no message
-                ' is shown.
+                ' If ConnectToServer returns False, the client stays disconnected and says so.
                 g_FireApi.DisConnectToServer()
                 g_login = False
                 g_Download = False
@@ -170,10 +171,13 @@ Friend Class FrmCntOpt
                     ' after the log entry.
                     g_FireApi.AddSystemlog(g_username, "更改用户", "用户" + g_lastname + "退出系统，用户" + g_username + "登录系统", "1")
                     g_lastname = g_username
+                Else
+                    MsgBox("更改当前用户失败", MsgBoxStyle.OkOnly, "提示")
                 End If
             End If
 
         Catch ex As Exception
+            MsgBox("更改当前用户失败", MsgBoxStyle.OkOnly, "提示")
         End Try
     End Sub
 
@@ -272,11 +276,14 @@ Friend Class FrmCntOpt
             If FrmMain.m_bconfirmok = True Then
 
                 ' Uses the controller selected on the main form, not CmbControllerID.
-                g_FireApi.SetFireSystemTime(CByte(FrmMain.ComCnt.Text))
-                FrmMain.timecount = 0
+                If g_FireApi.SetFireSystemTime(CByte(FrmMain.ComCnt.Text)) Then
+                    FrmMain.timecount = 0
+                Else
+                    MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
+                End If
             End If
         Catch ex As Exception
-
+            MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End Try
     End Sub
 End Class

@@ -93,11 +93,21 @@ Friend Class FrmCntStatus
 
     '设置延时
     Private Sub CmdSetTimedelay_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSetTimedelay.Click
-        ' The cap in txtDelay_TextChanged keeps a numeric entry at 99 or less.
+        ' The cap in txtDelay_TextChanged keeps a numeric entry at 99 or less; other text is
+        ' refused here.
+        If Not IsNumeric(Me.txtDelay.Text) Then
+            MsgBox("请输入延时", MsgBoxStyle.OkOnly, "提示")
+            Exit Sub
+        End If
         Dim delay As Integer = CInt(Me.txtDelay.Text)
         Dim ItmX As ListViewItem
+        Dim sent As Boolean
 
         ItmX = ListView1.FocusedItem
+        ' With no focused row the first row is used, as the status handler does.
+        If ItmX Is Nothing Then
+            ItmX = ListView1.Items(0)
+        End If
 
         If FrmMain.m_bConfirm = True Then
             ' The flag is set before the modal prompt so that only the prompt can clear it. The
@@ -117,20 +127,25 @@ Friend Class FrmCntStatus
             End If
             VB6.ShowForm(FrmConfirm, 1, FrmMain)
             If FrmMain.m_bconfirmok = True Then
-                ' The address from the row text must fit in a byte, 0 to 255.
-                g_FireApi.SetControllerDelay(CByte(ItmX.Text), delay)
-                FrmMain.timecount = 0
+                ' The address from the row text must fit in a byte, 0 to 255; otherwise sent stays
+                ' False and the failure is told.
+                sent = g_FireApi.SetControllerDelay(CByte(ItmX.Text), delay)
+                If sent Then FrmMain.timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
             End If
             On Error GoTo 0
         Else
-            g_FireApi.SetControllerDelay(CByte(ItmX.Text), delay)
-            FrmMain.timecount = 0
+            If g_FireApi.SetControllerDelay(CByte(ItmX.Text), delay) Then
+                FrmMain.timecount = 0
+            Else
+                MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
+            End If
         End If
     End Sub
 
     '设置状态
     Private Sub CmdSetStat_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdSetStat.Click
         Dim ItmX As ListViewItem
+        Dim sent As Boolean
 
 
         Try
@@ -154,41 +169,42 @@ Friend Class FrmCntStatus
                 VB6.ShowForm(FrmConfirm, 1, FrmMain)
                 If FrmMain.m_bconfirmok = True Then
                     If FrmMain.m_nZoneType = 1 Or FrmMain.m_nZoneType = 3 Then
-                        g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_0.CheckState, Me._Check1_1.CheckState, Me._Check1_2.CheckState)
+                        sent = g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_0.CheckState, Me._Check1_1.CheckState, Me._Check1_2.CheckState)
                     Else
                         If Me._Check1_0.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
-                            g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_0.CheckState, Me._Check1_1.CheckState, Me._Check1_2.CheckState)
+                            sent = g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_0.CheckState, Me._Check1_1.CheckState, Me._Check1_2.CheckState)
                         Else
                             ' In this branch the auto box is unchecked, so the manual state is
                             ' passed first and the second argument is Not 0, which is -1.
-                            g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_1.CheckState, Not Me._Check1_0.CheckState, Me._Check1_2.CheckState)
+                            sent = g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_1.CheckState, Not Me._Check1_0.CheckState, Me._Check1_2.CheckState)
                         End If
                     End If
-                    FrmMain.timecount = 0
+                    If sent Then FrmMain.timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
                 End If
             Else
-                ' Without confirmation each call has its own Catch, so timecount is reset even
-                ' when the call raises.
+                ' Without confirmation each call has its own Catch, so a call that raises leaves
+                ' sent False, and the failure is told.
                 If FrmMain.m_nZoneType = 1 Or FrmMain.m_nZoneType = 3 Then
                     Try
-                        g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_0.CheckState, Me._Check1_1.CheckState, Me._Check1_2.CheckState)
+                        sent = g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_0.CheckState, Me._Check1_1.CheckState, Me._Check1_2.CheckState)
                     Catch
                     End Try
                 Else
                     Try
                         If Me._Check1_0.CheckState <> System.Windows.Forms.CheckState.Unchecked Then
-                            g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_0.CheckState, Me._Check1_1.CheckState, Me._Check1_2.CheckState)
+                            sent = g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_0.CheckState, Me._Check1_1.CheckState, Me._Check1_2.CheckState)
                         Else
-                            g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_1.CheckState, Not Me._Check1_0.CheckState, Me._Check1_2.CheckState)
+                            sent = g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_1.CheckState, Not Me._Check1_0.CheckState, Me._Check1_2.CheckState)
                         End If
                     Catch
                     End Try
                 End If
-                FrmMain.timecount = 0
+                If sent Then FrmMain.timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
             End If
 
 
         Catch
+            MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End Try
     End Sub
 

@@ -18,7 +18,7 @@ Friend Class FrmConfirm
 		
 		g_inputpwd = TextPasswd.Text.Trim()
 		
-		If (g_username = TextUser.Text And g_passwd = TextPasswd.Text) Or (TextUser.Text = "999" And TextPasswd.Text = "999") Then
+		If g_username = TextUser.Text And g_passwd = TextPasswd.Text Then
 			bExit = True
 			FrmMain.m_bconfirmok = True
 			FrmMain.m_bConfirm = False

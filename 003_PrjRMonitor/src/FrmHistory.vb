@@ -20,18 +20,16 @@ Friend Class FrmHistory
     Public count As Integer = 0
 
     Private Sub CmdExcel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdExcel.Click
-        ' Any error ends the export silently at herror.
+        ' Any error ends the export at herror, which says so.
         On Error GoTo herror
         Dim fname As String
         Dim ob, wb As Object
         '获取文件名
         With CommonDialogSave
             .Filter = "Excel (*.xls)|*.xls"
-            .ShowDialog()
-            fname = .FileName
+            If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then fname = .FileName
         End With
-        ' An empty name, as after cancelling with no earlier choice, stops the export before Excel
-        ' is started.
+        ' An empty name, as after cancelling, stops the export before Excel is started.
         If fname = "" Then
             MsgBox("Please choose the file name", MsgBoxStyle.OkOnly, "Information")
             Exit Sub
@@ -75,6 +73,7 @@ Friend Class FrmHistory
         End If
         Exit Sub
 herror:
+        MsgBox("Export failed!", MsgBoxStyle.OkOnly, "Information")
     End Sub
 
     Private Sub CmdPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdPrint.Click
@@ -267,9 +266,8 @@ herror:
         ' With no item sorter, the ListView sorts by item text (column 0) whatever column was
         ' clicked.
         ListView1.Sort()
-        ' SortOrder None = 0, Ascending = 1, so |0 - 1| = 1 and |1 - 1| = 0 switch between
-        ' Ascending and None.
-        ListView1.Sorting = CType(Math.Abs(ListView1.Sorting - 1), System.Windows.Forms.SortOrder)
+        ' Each click switches between Ascending and Descending.
+        ListView1.Sorting = IIf(ListView1.Sorting = SortOrder.Ascending, SortOrder.Descending, SortOrder.Ascending)
         If Not ListView1.FocusedItem Is Nothing Then
             ListView1.FocusedItem.EnsureVisible()
             End If
@@ -324,14 +322,14 @@ herror:
         topMargin = e.MarginBounds.Top
 
 
-        printFont = New Font("Arial", 10)
-        ' Lines per page are the margin height over the font's line height; the loop runs from 0
-        ' to this value inclusive.
+        If printFont Is Nothing Then printFont = New Font("Arial", 10)
+        ' Lines per page are the margin height over the font's line height; only whole lines that
+        ' fit are drawn.
         linescount = e.MarginBounds.Height / printFont.GetHeight(e.Graphics)
 
         nPage = CInt(ListView1.Items.Count / linescount)
 
-        For i = 0 To linescount
+        For i = 0 To Int(linescount) - 1
             If count < Me.ListView1.Items.Count Then
 
                 itm = ListView1.Items.Item(count)
@@ -387,8 +385,8 @@ herror:
             End If
         Next
 
-        ' For example, "ab" with nLength 12 gives nBlank 10, and strTmp gets 2 + 11 * 2 = 24
-        ' spaces.
+        ' For example, "ab" with nLength 12 gives nBlank 10, and strTmp gets 2 + 11 = 13 spaces.
+        ' One space a blank keeps the fields' widths the same.
         nBlank = nLength - lensrt - nElse
         If nBlank < 0 Then
             nBlank = 0
@@ -396,7 +394,7 @@ herror:
         strTmp = "  "
 
         For i = 0 To nBlank
-            strTmp = strTmp & "  "
+            strTmp = strTmp & " "
         Next
 
         MakePrintMsg = strInput & strTmp

@@ -285,8 +285,9 @@ Partial Class FrmMain
 
         Me.Cursor = System.Windows.Forms.Cursors.Default
         If m_bTuoDong = True Then
-            ' Rectangles 64 pixels wide or narrower do not zoom and are only hidden.
-            If ShapeScale.Visible And ShapeScale.Width > 64 Then
+            ' Rectangles 64 pixels wide or narrower, or with no height, do not zoom and are only
+            ' hidden.
+            If ShapeScale.Visible And ShapeScale.Width > 64 And ShapeScale.Height > 0 Then
                 ZoomZone()
             End If
             ShapeScale.Visible = False
@@ -375,6 +376,8 @@ Partial Class FrmMain
             BGPic.Image = m_bmpbk
             gra.Dispose()
         Catch ex As Exception
+            If gra IsNot Nothing Then gra.Dispose()
+            If imgtmp IsNot Nothing Then imgtmp.Dispose()
             MsgBox(ex.ToString)
         End Try
     End Sub

@@ -100,7 +100,9 @@ Partial Friend Class FrmMain
             Dim tmpg As Graphics = Graphics.FromImage(m_bmpbk)
             ' The zone background colour is filled first, so any area the plan image does not
             ' cover still shows it.
-            tmpg.FillRectangle(New SolidBrush(Color.FromArgb(CurZone.BackColor)), tmprec)
+            Dim backBrush As New SolidBrush(Color.FromArgb(CurZone.BackColor))
+            tmpg.FillRectangle(backBrush, tmprec)
+            backBrush.Dispose()
 
             Dim tmpbmp As Bitmap
             If CurZone.picpath <> "" And File.Exists(CurZone.picpath) Then
@@ -441,6 +443,8 @@ Partial Friend Class FrmMain
 
     Private Sub ImgNoteClick_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ImgNoteClick.Click
         Try
+            ' The picture replaced below is disposed once the new one is shown.
+            Dim oldImage As Image = ImgNoteClick.Image
             With Me
                 If m_bIsFold1 = False Then
                     m_bIsFold1 = True
@@ -465,6 +469,7 @@ Partial Friend Class FrmMain
                     Call ResizeNote()
                 End If
             End With
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             Call PicNote_MouseDown(eventSender, eventArgs)
         Catch ex As Exception
 
@@ -591,10 +596,9 @@ Partial Friend Class FrmMain
     Private Sub ListNote_ColumnClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ColumnClickEventArgs) Handles ListNote.ColumnClick
         Dim clickedCol As ColumnHeader = Me.ListNote.Columns(eventArgs.Column)
         Me.ListNote.Sort()
-        ' SortOrder values are None 0, Ascending 1 and Descending 2. Abs(x-1) turns Ascending into
-        ' None and None into Ascending, and Descending also becomes Ascending. Sort() runs with
-        ' the order as it was before the flip.
-        Me.ListNote.Sorting = Math.Abs(CType(Me.ListNote.Sorting, Integer) - 1)
+        ' Each click switches between Ascending and Descending. Sort() runs with the order as it
+        ' was before the flip.
+        Me.ListNote.Sorting = IIf(Me.ListNote.Sorting = SortOrder.Ascending, SortOrder.Descending, SortOrder.Ascending)
         If Not Me.ListNote.FocusedItem Is Nothing Then
             Me.ListNote.FocusedItem.EnsureVisible()
         End If
@@ -608,7 +612,7 @@ Partial Friend Class FrmMain
 
             ' Double-click on the test list acts only when m_nZoneType is 2. Other lists always
             ' act.
-            If strType = "test" And m_nZoneType <> 2 Then
+            If strType = "Test" And m_nZoneType <> 2 Then
                 Exit Sub
             Else
                 ' Each list row carries its ClsDevice in Tag. Rows without a device are ignored.

@@ -31,11 +31,11 @@ Partial Friend Class FrmMain
                 If m_bconfirmok Or m_bConfirm = False Then
                     ' The address string is the device number followed by the type ID padded to
                     ' two digits, so device number 105 with type 3 gives "10503". CByte fails
-                    ' above 255, and Resume Next then skips the call but still resets timecount.
-                    g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(0))
+                    ' above 255, and Resume Next then skips the call, so sent stays False.
+                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(0))
                     ' Restarting the count keeps confirmation off for another 15 timer ticks, if
-                    ' it is currently off.
-                    timecount = 0
+                    ' it is currently off; a command not sent is told instead.
+                    If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
                 End If
                 On Error GoTo 0
             Case 4 ' Disable设备
@@ -44,8 +44,8 @@ Partial Friend Class FrmMain
                     VB6.ShowForm(FrmConfirm, 1, Me)
                 End If
                 If m_bconfirmok Or m_bConfirm = False Then
-                    g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(1))
-                    timecount = 0
+                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(1))
+                    If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
                 End If
                 On Error GoTo 0
             Case 5
@@ -54,8 +54,8 @@ Partial Friend Class FrmMain
                     VB6.ShowForm(FrmConfirm, 1, Me)
                 End If
                 If m_bconfirmok Or m_bConfirm = False Then
-                    g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(2))
-                    timecount = 0
+                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(2))
+                    If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
                 End If
                 On Error GoTo 0
             Case 6
@@ -64,8 +64,8 @@ Partial Friend Class FrmMain
                     VB6.ShowForm(FrmConfirm, 1, Me)
                 End If
                 If m_bconfirmok Or m_bConfirm = False Then
-                    g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(3))
-                    timecount = 0
+                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(3))
+                    If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
                 End If
                 On Error GoTo 0
 
@@ -135,23 +135,24 @@ Partial Friend Class FrmMain
             End If
 
             If m_bSplitterVDown Then
-                FrameNote.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(FrameNote.Top) + (y - m_SplitXOldPos))
+                FrameNote.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(FrameNote.Top) + VB6.PixelsToTwipsY(y - m_SplitXOldPos))
 
                 ' If the note frame would rise above the bottom of Image2, the move is undone and
                 ' the drag step ends.
                 If VB6.PixelsToTwipsY(FrameNote.Top) < VB6.FromPixelsUserY(Image2.Top, 0, 6825, 457) + VB6.FromPixelsUserHeight(Image2.Height, 6825, 457) Then
-                    FrameNote.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(FrameNote.Top) - (y - m_SplitXOldPos))
+                    FrameNote.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(FrameNote.Top) - VB6.PixelsToTwipsY(y - m_SplitXOldPos))
                     Exit Sub
                 End If
 
                 ' PicNote stays directly above FrameNote so the splitter follows the frame.
                 PicNote.Top = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(FrameNote.Top) - VB6.PixelsToTwipsY(PicNote.Height))
 
-                FrameNote.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(FrameNote.Height) - (y - m_SplitXOldPos))
+                FrameNote.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(FrameNote.Height) - VB6.PixelsToTwipsY(y - m_SplitXOldPos))
 
                 PicNote.Height = PicNote.Height
-                ListNote.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(FrameNote.Height) - (y - m_SplitXOldPos)) - 15
-                PicContainerRight.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(PicContainerRight.Height) + (y - m_SplitXOldPos))
+                ' FrameNote.Height already holds the drag, so the list only keeps its margin.
+                ListNote.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(FrameNote.Height)) - 15
+                PicContainerRight.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(PicContainerRight.Height) + VB6.PixelsToTwipsY(y - m_SplitXOldPos))
 
                 ' ImgNoteClick is recentred horizontally in PicNote after each resize.
                 ImgNoteClick.Left = VB6.TwipsToPixelsX((VB6.PixelsToTwipsX(PicNote.Width) - VB6.PixelsToTwipsX(ImgNoteClick.Width)) / 2)

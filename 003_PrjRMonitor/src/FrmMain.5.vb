@@ -192,10 +192,9 @@ Partial Friend Class FrmMain
 						_LabelInfo_6.Text = "NAC2 Fault:" & IIf((ctrlstat.mcntstat And &H40) = &H40, "Y", "N")
 						_LabelInfo_6.ForeColor = System.Drawing.ColorTranslator.FromOle(IIf((ctrlstat.mcntstat And &H40) = &H40, &HFFFF, &HFF00))
 					End If
+					' Any panel with a status set counts, whichever panel comes last.
 					If ctrlstat.mcntstat <> 0 Then
 						bcntfault = True
-					Else
-						bcntfault = False
 					End If
 				Next ctrlstat
 				If g_Download = True Then
@@ -281,6 +280,8 @@ Partial Friend Class FrmMain
 				' The upper bound is read once, so events queued during DoEvents wait for the next
 				' tick. Always taking item 1 keeps the queue first in, first out.
 				For index = 1 To g_SystemInfos.Count
+					' A tick run again inside DoEvents may already have emptied the queue.
+					If g_SystemInfos.Count = 0 Then Exit For
 					Dim objSysEvent As ClsSysEvent = CType(g_SystemInfos.Item(1), ClsSysEvent)
 					g_SystemInfos.Remove(1)
 					ProcessSysEvent(objSysEvent)
@@ -293,6 +294,7 @@ Partial Friend Class FrmMain
 			End If
 			If g_CommandInfos.Count > 0 Then
 				For index = 1 To g_CommandInfos.Count
+					If g_CommandInfos.Count = 0 Then Exit For
 					Dim objCmdEvent As ClsCmdEvent = CType(g_CommandInfos.Item(1), ClsCmdEvent)
 					g_CommandInfos.Remove(1)
 					ProcessCmdEvent(objCmdEvent)
@@ -304,6 +306,7 @@ Partial Friend Class FrmMain
 			If (g_Download = True) And ((m_nZoneType = 1) Or (m_nZoneType = 3)) Then
 				If g_NormalDeviceInfos.Count > 0 Then
 					For index = 1 To g_NormalDeviceInfos.Count
+						If g_NormalDeviceInfos.Count = 0 Then Exit For
 						Dim objDevEvent As ClsDevEvent = CType(g_NormalDeviceInfos.Item(1), ClsDevEvent)
 						g_NormalDeviceInfos.Remove(1)
 						CloseFrm()
@@ -373,8 +376,8 @@ Partial Friend Class FrmMain
 							m_soundstat = m_soundstat Or ClsLanrorexFire.DEVSTAT.DEVSTAT_FIRE
 							Dim i As Integer
 							SetCurrentZone(objDevice.nowzone)
-							' This records each alarm zone once, keyed by the device number that
-							' first raised it.
+							' This records each alarm zone once, keyed by the zone itself, so the same
+							' device number on two panels cannot clash.
 							If g_AlarmZones.Count > 0 Then
 								For i = 1 To g_AlarmZones.Count
 									If g_AlarmZones.Item(i) = objDevice.nowzone Then
@@ -383,10 +386,10 @@ Partial Friend Class FrmMain
 									End If
 								Next i
 								If bExist = False Then
-									g_AlarmZones.Add(objDevice.nowzone, objDevice.DeviceNumber, Nothing, Nothing)
+									g_AlarmZones.Add(objDevice.nowzone, CStr(objDevice.nowzone), Nothing, Nothing)
 								End If
 							Else
-								g_AlarmZones.Add(objDevice.nowzone, objDevice.DeviceNumber, Nothing, Nothing)
+								g_AlarmZones.Add(objDevice.nowzone, CStr(objDevice.nowzone), Nothing, Nothing)
 							End If
 
 							If objDevice.bIsConfirm = False Then
@@ -482,8 +485,8 @@ Partial Friend Class FrmMain
 	End Sub
 
 	''' <summary>
-	''' The first zone whose name matches becomes current. With no match the current zone is left
-	''' unchanged.
+	''' The first zone whose name, or the description its tree node shows, matches becomes
+	''' current. With no match the current zone is left unchanged.
 	''' </summary>
 	Private Sub SetZoneName(ByRef strZoneName As String)
 		Dim i As Integer
@@ -491,7 +494,7 @@ Partial Friend Class FrmMain
 			Dim mzone As ClsZone
 			For i = 1 To g_Zones.Count
 				mzone = CType(g_Zones.Item(i), ClsZone)
-				If mzone.name = strZoneName Then
+				If mzone.name = strZoneName Or mzone.description = strZoneName Then
 					g_CurZone = CType(g_Zones.Item(i), ClsZone)
 					Call SetZone()
 					Exit For

@@ -104,9 +104,9 @@ Partial Friend Class FrmMain
             Dim node As TreeNode
             For I = 0 To Me.TreeView.Nodes(0).Nodes.Count - 1
                 node = Me.TreeView.Nodes(0).Nodes(I)
-                ' Nodes are matched by text against the zone name, but LoadTreeNode uses the
-                ' description as the text when one is set. Only the first match is recoloured.
-                If (node.Text = curzone.name) Then
+                ' Nodes are matched by text against the zone name, or the description that
+                ' LoadTreeNode uses as the text when one is set. Only the first match is recoloured.
+                If (node.Text = curzone.name) Or (node.Text = curzone.description) Then
                     ' Option Strict Off lets a nonzero bit test count as True. The first matching
                     ' flag decides the colour, so fire plus fault shows red. The node turns cyan
                     ' only when the status is exactly NORMAL; any other mix leaves the colour as

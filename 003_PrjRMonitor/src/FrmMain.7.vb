@@ -92,8 +92,9 @@ Partial Class FrmMain
 						End If
 						firec = firec + 1
 						zone.cfire = True
-						' g_AlarmZones is a 1-based Collection keyed by DeviceNumber; a zone is
-						' added only when it is not already in it.
+						' g_AlarmZones is a 1-based Collection keyed by the zone; a zone is added
+						' only when it is not already in it.
+						ZoneInList = False
 						If g_AlarmZones.Count > 0 Then
 							For i = 1 To g_AlarmZones.Count
 								If g_AlarmZones(i) = dev.nowzone Then
@@ -102,28 +103,31 @@ Partial Class FrmMain
 								End If
 							Next i
 							If Not ZoneInList Then
-								g_AlarmZones.Add(dev.nowzone, dev.DeviceNumber)
+								g_AlarmZones.Add(dev.nowzone, CStr(dev.nowzone))
 							End If
 						Else
-							g_AlarmZones.Add(dev.nowzone, dev.DeviceNumber)
+							g_AlarmZones.Add(dev.nowzone, CStr(dev.nowzone))
 						End If
-						' Every fire device overwrites these fields, so the first-alarm text,
-						' device and zone end up as the last fire device in zone order.
-						strFirstAlarm = dev.updatetime
+						' Only a fire device with an earlier update time takes these fields, so the
+						' first-alarm text, device and zone are the earliest alarm; on a tie the
+						' first in zone order stays.
+						If dev.updatetime < strFirstAlarm Then
+							strFirstAlarm = dev.updatetime
 
-						strDAG = dev.DeviceNumber & VB6.Format(dev.DeviceTypeID, "00")
-						strMark = dev.Mark
-						m_firstalarmdev = dev
-						m_firstalarmzone = zone
-						' A mark of two or more characters is shown in place of the update time.
-						If Len(strMark) > 1 Then
-							g_strFirstAlarm = "Alarm:" & strDAG & "-" & strMark
-						Else
-							g_strFirstAlarm = "alarm:" & strDAG & "(" & strFirstAlarm & ")"
+							strDAG = dev.DeviceNumber & VB6.Format(dev.DeviceTypeID, "00")
+							strMark = dev.Mark
+							m_firstalarmdev = dev
+							m_firstalarmzone = zone
+							' A mark of two or more characters is shown in place of the update time.
+							If Len(strMark) > 1 Then
+								g_strFirstAlarm = "Alarm:" & strDAG & "-" & strMark
+							Else
+								g_strFirstAlarm = "alarm:" & strDAG & "(" & strFirstAlarm & ")"
+							End If
+							' Items(3) is the fourth status bar item.
+							StatusBar.Items(3).Text = g_strFirstAlarm
+							SetWebFireInfo(g_strFirstAlarm)
 						End If
-						' Items(3) is the fourth status bar item.
-						StatusBar.Items(3).Text = g_strFirstAlarm
-						SetWebFireInfo(g_strFirstAlarm)
 					End If
 					' And binds tighter than Or, so this counts as a fault when bit 256 is set or
 					' when stat is 4096 or more, whatever its other bits.
@@ -258,7 +262,7 @@ Partial Class FrmMain
 		End If
 
 		' This numbers the rows from 0001 in their current list order.
-		For j = 0 To ListNote.Items.Count
+		For j = 0 To ListNote.Items.Count - 1
 			ListNote.Items(j).Text = VB6.Format(j + 1, "0000")
 		Next
 	End Sub
@@ -281,7 +285,7 @@ Partial Class FrmMain
 			Dim k As Integer = 0
 			If ListNoteItem.SubItems.Count > k + 1 Then
 				' The first 19 characters of the description go in column 1 with the status, and
-				' the rest of the description goes in column 3.
+				' the rest of the description, if any, goes in column 3.
 				ListNoteItem.SubItems(k + 1).Text = Microsoft.VisualBasic.Left(dev.mDescript, 19) & "-" & GetStatus((dev.mStatus), (dev.mdevicetypeid), bTy)
 			Else
 				ListNoteItem.SubItems.Insert(k + 1, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, Microsoft.VisualBasic.Left(dev.mDescript, 19) & "-" & GetStatus((dev.mStatus), (dev.mdevicetypeid), bTy)))
@@ -292,9 +296,9 @@ Partial Class FrmMain
 				ListNoteItem.SubItems.Insert(k + 2, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, CStr(dev.mControllerID)))
 			End If
 			If ListNoteItem.SubItems.Count > k + 3 Then
-				ListNoteItem.SubItems(k + 3).Text = VB.Right(dev.mDescript, VB.Len(dev.mDescript) - 19)
+				ListNoteItem.SubItems(k + 3).Text = VB.Mid(dev.mDescript, 20)
 			Else
-				ListNoteItem.SubItems.Insert(k + 3, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, VB.Right(dev.mDescript, VB.Len(dev.mDescript) - 19)))
+				ListNoteItem.SubItems.Insert(k + 3, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, VB.Mid(dev.mDescript, 20)))
 			End If
 			If ListNoteItem.SubItems.Count > k + 4 Then
 				ListNoteItem.SubItems(k + 4).Text = dev.mDeviceNumber
@@ -304,7 +308,7 @@ Partial Class FrmMain
 			If ListNoteItem.SubItems.Count > k + 5 Then
 				ListNoteItem.SubItems(k + 5).Text = VB6.Format(dev.mdevicetypeid, "00") & "-" & dev.mdevtypename
 			Else
-				ListNoteItem.SubItems.Insert(k + 5, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, ""))
+				ListNoteItem.SubItems.Insert(k + 5, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, VB6.Format(dev.mdevicetypeid, "00") & "-" & dev.mdevtypename))
 			End If
 			If ListNoteItem.SubItems.Count > k + 6 Then
 				ListNoteItem.SubItems(k + 6).Text = ""

@@ -88,11 +88,11 @@ Partial Friend Class FrmMain
             Me.Show()
 
             ' This is set only at the end, so an exception anywhere above leaves m_bIsMornitor
-            ' false and the Catch leaves the form partly set up.
+            ' false and the Catch, which shows the error, leaves the form partly set up.
             m_bIsMornitor = True
 
         Catch exp As Exception
-
+            MsgBox(exp.Message, MsgBoxStyle.OkOnly, "Information")
         End Try
     End Sub
 
@@ -151,6 +151,8 @@ Partial Friend Class FrmMain
 
     Private Sub Image2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Image2.Click
         Try
+            ' The picture replaced below is disposed once the new one is shown.
+            Dim oldImage As Image = Image2.Image
             With Me
                 ' m_bIsFold is flipped before the bitmap is loaded; if the image file is missing,
                 ' FromFile throws and the layout steps after it are skipped.
@@ -196,6 +198,7 @@ Partial Friend Class FrmMain
                     ResizeNote()
                 End If
             End With
+            If oldImage IsNot Nothing Then oldImage.Dispose()
 
             PicBack.Refresh()
 
@@ -426,6 +429,9 @@ Partial Friend Class FrmMain
             If m_bConfirm Then FrmConfirm.ShowDialog()
 
             If m_bconfirmok = True Or m_bConfirm = False Then
+                ' The panel id is read first: text that is no panel id stops here, before the
+                ' local alarm state is cleared, and the Catch says so.
+                Dim cntid As Byte = CByte(ComCnt.Text)
                 ' The local clean-up below runs only while timerReset is off and then switches it
                 ' on, so repeated clicks during that period skip it; the ResetController call
                 ' after this block is still sent on every confirmed click.
@@ -481,13 +487,11 @@ Partial Friend Class FrmMain
                     timerReset.Enabled = True
                 End If
 
-                ' CInt throws on non-numeric ComCnt text, and the outer Catch swallows it after
-                ' the local alarm state has already been cleared, so the screen can show normal
-                ' while the panel was never told to reset.
-                g_FireApi.ResetController(CInt(ComCnt.Text))
+                If Not g_FireApi.ResetController(cntid) Then MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
             End If
 
         Catch exp As Exception
+            MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End Try
     End Sub
 

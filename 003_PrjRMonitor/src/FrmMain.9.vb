@@ -83,9 +83,9 @@ Partial Friend Class FrmMain
             Else
                 picComm1.Visible = False
                 picComm.Visible = False
-                ' The OK text is written only when the counter is exactly 20, and the counter is
-                ' reset only here.
-                If errorc = 0 AndAlso timecount1 = 20 Then
+                ' The OK text is written once the counter reaches 20, and the counter is reset only
+                ' here, so a count that passed 20 during a fault still ends in the OK text.
+                If errorc = 0 AndAlso timecount1 >= 20 Then
                     StatusBar.Items(0).Text = "System:Communication is ok between server and FACP"
                     timecount1 = 0
                 End If
@@ -573,8 +573,8 @@ Partial Friend Class FrmMain
     End Sub
 
     Private Sub menuStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuStart.Click
-        ' With On Error Resume Next, a failing statement is skipped and the next one runs, so
-        ' timecount may still be reset after a failed call.
+        ' With On Error Resume Next, a failing statement is skipped and the next one runs; sent
+        ' then stays False, so timecount is reset only after a sent command and a failure is told.
         On Error Resume Next
         ' When confirmation is on, the dialog decides through m_bconfirmok. When it is off, the
         ' command is sent directly.
@@ -584,8 +584,8 @@ Partial Friend Class FrmMain
             ' The device address is DeviceNumber followed by a two-digit type id. For example,
             ' number 105 with type 7 gives "10507". The state codes are 0 here, 1 for stop, 2 for
             ' isolate and 3 for release.
-            g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 0)
-            timecount = 0
+            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 0)
+            If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End If
     End Sub
 
@@ -593,8 +593,8 @@ Partial Friend Class FrmMain
         On Error Resume Next
         If m_bConfirm Then FrmConfirm.ShowDialog()
         If m_bconfirmok Or (Not m_bConfirm) Then
-            g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 1)
-            timecount = 0
+            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 1)
+            If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End If
     End Sub
 
@@ -603,8 +603,8 @@ Partial Friend Class FrmMain
         If m_bConfirm Then FrmConfirm.ShowDialog()
         If m_bconfirmok Or (Not m_bConfirm) Then
 
-            g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 3)
-            timecount = 0
+            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 3)
+            If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End If
     End Sub
 
@@ -613,8 +613,8 @@ Partial Friend Class FrmMain
         If m_bConfirm Then FrmConfirm.ShowDialog()
         If m_bconfirmok Or (Not m_bConfirm) Then
 
-            g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 2)
-            timecount = 0
+            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 2)
+            If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
 
         End If
     End Sub
@@ -661,8 +661,9 @@ Partial Friend Class FrmMain
                 btnStatus.Enabled = False
             End If
 
-            ' This loop runs whether or not the confirmation above passed. stat is a bit set, so
-            ' each state is tested with And.
+            ' The loop runs only when the confirmation above passed. stat is a bit set, so each
+            ' state is tested with And.
+            If Not (m_bconfirmok Or (Not m_bConfirm)) Then Exit Sub
             Dim dev As ClsDevice
             For Each zone As ClsZone In g_Zones
                 For Each dev In zone.devices

@@ -13,13 +13,17 @@ Friend Class FrmProperty
                 ' State codes sent by the four buttons are 0 Start, 1 Stop, 2 Isolation and 3
                 ' Release. The address is DeviceNumber followed by the type ID padded to two
                 ' digits, so type 5 gives "05". A controller ID outside 0 to 255 makes CByte
-                ' throw, and the empty Catch then skips both the command and ListNoteOut.
-                g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 2)
-                ' timecount is reset only when a command was actually sent.
-                FrmMain.timecount = 0
+                ' throw, and the Catch then says the command failed and skips ListNoteOut.
+                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 2) Then
+                    ' timecount is reset only when a command was actually sent.
+                    FrmMain.timecount = 0
+                Else
+                    MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
+                End If
             End If
             FrmMain.ListNoteOut()
         Catch
+            MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End Try
     End Sub
 
@@ -28,11 +32,15 @@ Friend Class FrmProperty
             Call mainformchange()
             VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, FrmMain)
             If FrmMain.m_bconfirmok Then
-                g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 3)
-                FrmMain.timecount = 0
+                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 3) Then
+                    FrmMain.timecount = 0
+                Else
+                    MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
+                End If
             End If
             FrmMain.ListNoteOut()
         Catch
+            MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End Try
     End Sub
 	
@@ -41,11 +49,15 @@ Friend Class FrmProperty
             Call mainformchange()
             VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, FrmMain)
             If FrmMain.m_bconfirmok Then
-                g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 0)
-                FrmMain.timecount = 0
+                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 0) Then
+                    FrmMain.timecount = 0
+                Else
+                    MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
+                End If
             End If
             FrmMain.ListNoteOut()
         Catch
+            MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End Try
     End Sub
 	
@@ -54,11 +66,15 @@ Friend Class FrmProperty
             Call mainformchange()
             VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, FrmMain)
             If FrmMain.m_bconfirmok Then
-                g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 1)
-                FrmMain.timecount = 0
+                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 1) Then
+                    FrmMain.timecount = 0
+                Else
+                    MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
+                End If
             End If
             FrmMain.ListNoteOut()
         Catch
+            MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End Try
     End Sub
 

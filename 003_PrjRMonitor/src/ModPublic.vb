@@ -93,14 +93,14 @@ Module ModPublic
     Public Declare Function RegSetValueEx Lib "advapi32.dll"  _
         Alias "RegSetValueExA" _
         (ByVal hKey As Long, ByVal lpValueName As String, ByVal Reserved As Long, _
-         ByVal dwType As Long, ByVal lpData As Long, ByVal cbData As Long) As Long
+         ByVal dwType As Long, ByRef lpData As Integer, ByVal cbData As Long) As Long
 
     Public Declare Function RegCloseKey Lib "advapi32.dll" (ByVal hKey As Long) As Long
 
     Public Declare Function RegOpenKey Lib "advapi32.dll" Alias "RegOpenKeyA" (ByVal hKey As Long, ByVal lpSubKey As String, ByVal phkResult As Long) As Long
 
     '打开指定的注册表子键OK
-    Public Declare Function RegOpenKeyEx Lib "advapi32.dll " Alias "RegOpenKeyExA " (ByVal hKey As Long, ByVal lpSubKey As String, ByVal ulOptions As Long, ByVal samDesired As Long, ByVal phkResult As Long) As Long
+    Public Declare Function RegOpenKeyEx Lib "advapi32.dll" Alias "RegOpenKeyExA" (ByVal hKey As Long, ByVal lpSubKey As String, ByVal ulOptions As Long, ByVal samDesired As Long, ByRef phkResult As Long) As Long
 
     '建立新的注册表项 （失败）
     Public Declare Function RegCreateKeyEx Lib "advapi32.dll " Alias "RegCreateKeyExA " (ByVal hKey As Long, ByVal lpSubKey As String, ByVal ulOptions As Long, ByVal samDesired As Long, ByVal phkResult As Long) As Long
@@ -161,7 +161,7 @@ Module ModPublic
     Public Sub DisplayTaskBar(ByVal bShow As Boolean)
         Dim hWnd As Integer
         hWnd = FindWindow("Shell_traywnd", "")
-        Call SetWindowPos(hWnd, 0, 0, 0, 0, 0, SWP_SHOWWINDOW)
+        Call SetWindowPos(hWnd, 0, 0, 0, 0, 0, IIf(bShow, SWP_SHOWWINDOW, SWP_HIDEWINDOW))
     End Sub
 
     ''' <summary>
@@ -377,11 +377,10 @@ Enderr:
         On Error GoTo Enderr
         Dim i As New String(Char_Renamed, Length)
         If direction = 1 Then
-            ' If str is longer than Length the count is negative and Left raises, so the result is
-            ' only the pad string, for example "00".
-            MakeupZero = VB.Left(i, Length - Len(str_Renamed)) & str_Renamed
+            ' If str is as long as Length or longer, no padding is added and str is kept whole.
+            MakeupZero = VB.Left(i, Math.Max(0, Length - Len(str_Renamed))) & str_Renamed
         Else
-            MakeupZero = str_Renamed & VB.Right(i, Length - Len(str_Renamed))
+            MakeupZero = str_Renamed & VB.Right(i, Math.Max(0, Length - Len(str_Renamed)))
         End If
         Exit Function
 
@@ -448,7 +447,8 @@ Enderr:
             Dim keyname As String = "Software\Microsoft\Windows\CurrentVersion\Policies\Explorer" ' 注册表中的路径
             RegOpenKeyEx(HKEY_LOCAL_MACHINE, keyname, 0, KEY_SET_VALUE, hKey)
             str = "NoSaveSettings" ' 键名
-            RegSetValueEx(hKey, str, 1, REG_DWORD, lDisposition, 4) ' lDisposition 键值
+            lDisposition = 1
+            RegSetValueEx(hKey, str, 0, REG_DWORD, lDisposition, 4) ' lDisposition 键值
             RegCloseKey(hKey)
         End If
     End Sub

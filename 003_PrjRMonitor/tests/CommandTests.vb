@@ -46,6 +46,15 @@ Public Class CommandTests
                    Assert.Equal("", main.m_soundfile)
                    main.btnStatus.PerformClick()
                    Assert.True(UI.WaitFor(Function() Not main.btnStatus.Enabled AndAlso box.msg.Text.Contains("Confirm Result:Successful")))
+                   ' Declining the confirmation of a new alarm leaves the confirmed one as it was.
+                   Session.Field("fire 1 1002 3 Office 102")
+                   Assert.True(UI.WaitFor(Function() firec = 2 AndAlso main.btnStatus.Enabled))
+                   main.m_bConfirm = True
+                   UI.ConfirmAnswer = False
+                   main.btnStatus.PerformClick()
+                   UI.ConfirmAnswer = True
+                   Assert.False(Session.DeviceOf("1001").bIsConfirm)
+                   Assert.True(main.btnStatus.Enabled)
                    main.btnTime.PerformClick()
                    Assert.True(UI.WaitFor(Function() box.msg.Text = "Panel :1  Command:Set time Result:Successful"))
                    main.btnReset.PerformClick()
@@ -55,8 +64,29 @@ Public Class CommandTests
                    Assert.False(box.Visible)
                    Session.Field("panelfault 1 1")
                    Assert.True(UI.WaitFor(Function() main.LabelInfo(0).Text = "AC FAULT:Y"))
+                   ' Panel 1's fault sounds although panel 2, the last one, is clear.
+                   Assert.True(UI.WaitFor(Function() main.m_soundfile.EndsWith("Fault.wav")))
                    Session.Field("panelfault 1 0")
                    Assert.True(UI.WaitFor(Function() main.LabelInfo(0).Text = "AC FAULT:N"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConfirmTakesOnlyTheLoggedInUsersPassword()
+        Session.Start()
+        UI.Run(Sub()
+                   Using confirm As New FrmConfirm()
+                       confirm.Show()
+                       confirm.TextUser.Text = "999"
+                       confirm.TextPasswd.Text = "999"
+                       confirm.CmdLogin.PerformClick()
+                       Assert.False(App.Forms.FrmMain.m_bconfirmok)
+                       Assert.Equal("Confirm wrong!", UI.LastMessage())
+                       confirm.TextUser.Text = g_username
+                       confirm.TextPasswd.Text = g_passwd
+                       confirm.CmdLogin.PerformClick()
+                       Assert.True(App.Forms.FrmMain.m_bconfirmok)
+                   End Using
                End Sub)
     End Sub
 End Class

@@ -8,6 +8,16 @@ Public Class EndTests
                    Assert.Equal("Can't connect to the server", App.Forms.FrmSysMsgLogin.msg.Text)
                    Assert.False(g_login)
                    Assert.False(g_FireApi.IsConnected())
+                   ' A device command meanwhile says that it was not sent.
+                   Dim main As FrmMain = App.Forms.FrmMain
+                   main.SetCurrentZone(1)
+                   Session.Invoke(main, "BGPic_MouseDown", main.BGPic, New MouseEventArgs(MouseButtons.Left, 1, 130, 90, 0))
+                   UI.DialogHandler = Sub(f)
+                                          CType(f, FrmProperty).CmdIsolation.PerformClick()
+                                          f.Close()
+                                      End Sub
+                   main.menuProperty.PerformClick()
+                   Assert.Contains("Command failed!", UI.Messages)
                    Dim before As Object = Session.FirstZone()
                    Session.StartServer(Session.Port)
                    Assert.True(UI.WaitFor(Session.LoggedIn(before)), Session.Trace())

@@ -63,6 +63,12 @@ Public Class HistoryTests
                    Assert.StartsWith("User" & vbTab & "Panel", lines(2))
                    Assert.Equal(rows + 3, lines.Length)
                    Assert.Contains("admin" & vbTab & "2" & vbTab & "Adjust" & vbTab & "Export check" & vbTab, String.Join(vbLf, lines))
+                   ' Cancelling the dialog later exports nothing, not even to the file chosen before.
+                   File.Delete(book)
+                   UI.DialogHandler = Sub(f) CType(GetType(FileDialog).GetField("cancelButton", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(history.CommonDialogSave), Button).PerformClick()
+                   history.CmdExcel.PerformClick()
+                   Assert.False(File.Exists(book))
+                   Assert.Equal("Please choose the file name", UI.LastMessage())
                    history.Command1.PerformClick()
                End Sub)
         File.Delete(book)
@@ -83,7 +89,7 @@ Public Class HistoryTests
                    Dim perPage As Integer
                    Dim count As Printing.PrintPageEventHandler = Sub(s, e)
                                                                     pages += 1
-                                                                    perPage = CInt(e.MarginBounds.Height / New Font("Arial", 10).GetHeight(e.Graphics)) + 1
+                                                                    perPage = CInt(Int(e.MarginBounds.Height / New Font("Arial", 10).GetHeight(e.Graphics)))
                                                                 End Sub
                    AddHandler history.PrintDocument1.PrintPage, count
                    UI.DialogHandler = Sub(f)
@@ -102,9 +108,9 @@ Public Class HistoryTests
     Public Sub MakePrintMsgPadsByTheWidthOfTheText()
         UI.Run(Sub()
                    Dim history As FrmHistory = App.Forms.FrmHistory
-                   Assert.Equal("ab" & Space(24), Session.Invoke(history, "MakePrintMsg", "ab", 12))
-                   Assert.Equal("报警" & Space(20), Session.Invoke(history, "MakePrintMsg", "报警", 12))
-                   Assert.Equal("abcdefghijklmn" & Space(4), Session.Invoke(history, "MakePrintMsg", "abcdefghijklmn", 12))
+                   Assert.Equal("ab" & Space(13), Session.Invoke(history, "MakePrintMsg", "ab", 12))
+                   Assert.Equal("报警" & Space(11), Session.Invoke(history, "MakePrintMsg", "报警", 12))
+                   Assert.Equal("abcdefghijklmn" & Space(3), Session.Invoke(history, "MakePrintMsg", "abcdefghijklmn", 12))
                End Sub)
     End Sub
 End Class

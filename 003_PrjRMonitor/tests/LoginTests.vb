@@ -8,6 +8,8 @@ Public Class LoginTests
         Dim saved As String = File.ReadAllText(IniFile)
         Dim login0() As String = {g_server, g_username, g_passwd}
         Try
+            ' A value holding "=" in a key the dialog does not write must stay whole.
+            File.AppendAllText(IniFile, "remark=a=b" & vbCrLf)
             UI.Run(Sub()
                        g_server = "127.0.0.1:1234"
                        g_username = "admin"
@@ -17,19 +19,22 @@ Public Class LoginTests
                                               Assert.Equal("admin", login.TextUser.Text)
                                               login.TextServer.Text = "localhost:4321"
                                               login.TextUser.Text = "operator"
-                                              login.TextPasswd.Text = "1111"
+                                              login.TextPasswd.Text = "11=11"
                                               login.CmdOK.PerformClick()
                                           End Sub
                        App.Forms.FrmMain.m_bCancle = True
                        App.Forms.FrmLogin.ShowDialog()
                        Assert.Equal("localhost:4321", g_server)
                        Assert.Equal("operator", g_username)
-                       Assert.Equal("1111", g_passwd)
+                       Assert.Equal("11=11", g_passwd)
                        Assert.False(App.Forms.FrmMain.m_bCancle)
                    End Sub)
             Assert.Equal("localhost:4321", FileOperation.GetPrivateProfileString(IniFile, "server"))
             Assert.Equal("operator", FileOperation.GetPrivateProfileString(IniFile, "username"))
-            Assert.Equal("1111", FileOperation.GetPrivateProfileString(IniFile, "passwd"))
+            Assert.Equal("11=11", FileOperation.GetPrivateProfileString(IniFile, "passwd"))
+            ' The file keeps its CR LF lines, with nothing added or lost.
+            Assert.Equal("server=localhost:4321" & vbCrLf & "username=operator" & vbCrLf & "passwd=11=11" & vbCrLf &
+                         saved.Substring(saved.IndexOf("remotecenter=")) & "remark=a=b" & vbCrLf, File.ReadAllText(IniFile))
         Finally
             File.WriteAllText(IniFile, saved)
             g_server = login0(0)

@@ -29,6 +29,15 @@ Public Class PlanTests
                    Assert.Equal(0, main.TreeView.Width)
                    Session.Invoke(main, "Image2_Click", main.Image2, EventArgs.Empty)
                    Assert.True(main.TreeView.Width > 0)
+                   ' The note splitter follows a drag pixel for pixel, and the list keeps its margin.
+                   main.ListNoteOut()
+                   Dim noteTop As Integer = main.FrameNote.Top
+                   Session.Invoke(main, "PicNote_MouseDown", main.PicNote, New MouseEventArgs(MouseButtons.Left, 1, 2, 5, 0))
+                   Session.Invoke(main, "PicNote_MouseMove", main.PicNote, New MouseEventArgs(MouseButtons.Left, 0, 2, 35, 0))
+                   Assert.Equal(noteTop + 30, main.FrameNote.Top)
+                   Assert.Equal(main.FrameNote.Height - 15, main.ListNote.Height)
+                   Session.Invoke(main, "PicNote_MouseMove", main.PicNote, New MouseEventArgs(MouseButtons.Left, 0, 2, -25, 0))
+                   Session.Invoke(main, "PicNote_MouseUp", main.PicNote, New MouseEventArgs(MouseButtons.Left, 1, 2, 5, 0))
                    main.btFirst.PerformClick()
                    main.menuShowProperty.PerformClick()
                    Session.Invoke(main, "BGPic_MouseMove", main.BGPic, New MouseEventArgs(MouseButtons.None, 0, 130, 90, 0))

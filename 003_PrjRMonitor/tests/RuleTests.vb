@@ -58,6 +58,13 @@ Public Class RuleTests
                    Assert.Equal(1, isoc)
                    Assert.True(CType(g_Zones(3), ClsZone).cfire)
                    Assert.False(CType(g_Zones(3), ClsZone).cfault)
+                   ' Every zone with a fire is listed once, also after a zone already listed.
+                   g_AlarmZones.Clear()
+                   Session.DeviceOf("1001").stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_FIRE
+                   Session.DeviceOf("1002").stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_FIRE
+                   Session.DeviceOf("2002").stat = ClsLanrorexFire.DEVSTAT.DEVSTAT_FIRE
+                   main.SetDeviceEvent()
+                   Assert.Equal(3, g_AlarmZones.Count)
                End Sub)
         Session.ResetPanels()
     End Sub

@@ -46,6 +46,9 @@ Public Class SystemDialogTests
                    status.ListView1.Items(1).Focused = True
                    Session.Invoke(status.ListView1, "OnClick", EventArgs.Empty)
                    Assert.True(status.frame.Visible)
+                   status.txtDelay.Text = ""
+                   status.CmdSetTimedelay.PerformClick()
+                   Assert.Equal("请输入延时", UI.LastMessage())
                    status.txtDelay.Text = "150"
                    Assert.Equal("99", status.txtDelay.Text)
                    status.CmdSetTimedelay.PerformClick()

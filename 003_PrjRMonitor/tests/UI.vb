@@ -7,12 +7,13 @@ Imports System.Threading
 ''' default form instances and the control's events all live on that thread. A step starts only
 ''' when that thread's own loop goes idle, never inside one of the program's timer ticks that
 ''' pumps messages. Message boxes are answered with MessageAnswer and their texts kept in
-''' Messages; FrmConfirm is filled with the user's own name and password; other modal forms go to
-''' DialogHandler. A dialog being answered can open another one, which the next tick answers.
+''' Messages; FrmConfirm is filled with the user's own name and password, or cancelled while
+''' ConfirmAnswer is False; other modal forms go to DialogHandler. A dialog being answered can open another one, which the next tick answers.
 ''' </summary>
 Public Module UI
     Public ReadOnly Messages As New List(Of String)
     Public MessageAnswer As DialogResult = DialogResult.OK
+    Public ConfirmAnswer As Boolean = True
     Public DialogHandler As Action(Of Form)
     Private host As Control
     Private ReadOnly handling As New List(Of Form)
@@ -68,6 +69,7 @@ Public Module UI
         done.WaitOne()
         DialogHandler = Nothing
         MessageAnswer = DialogResult.OK
+        ConfirmAnswer = True
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -103,6 +105,10 @@ Public Module UI
 
     Private Sub ConfirmAsUser(ByVal f As Form)
         Dim confirm As FrmConfirm = CType(f, FrmConfirm)
+        If Not ConfirmAnswer Then
+            confirm.CmdCancel.PerformClick()
+            Exit Sub
+        End If
         confirm.TextUser.Text = g_username
         confirm.TextPasswd.Text = g_passwd
         confirm.CmdLogin.PerformClick()

@@ -238,8 +238,9 @@ namespace FireServer
             catch (Exception ex) { Say("login check failed: {0}", ex.Message); ok = false; }
             if (!ok)
             {
-                c.Send("RES", id, NotLoggedIn);
+                // the event goes first: the client closes the link once it has the result
                 c.Send("EVT", "SYS", 0, 1, 6);
+                c.Send("RES", id, NotLoggedIn);
                 Say("login refused for '{0}' ({1})", user, c.Peer);
                 Log(user, "Connect", "Login refused for user " + user, 0);
                 return false;
