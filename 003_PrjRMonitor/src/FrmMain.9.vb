@@ -659,26 +659,25 @@ Partial Friend Class FrmMain
                 m_soundstat = ClsLanrorexFire.DEVSTAT.DEVSTAT_NORMAL
                 g_FireApi.ConfirmAlarm(ComCnt.Text)
                 btnStatus.Enabled = False
-            End If
 
-            ' The loop runs only when the confirmation above passed. stat is a bit set, so each
-            ' state is tested with And.
-            If Not (m_bconfirmok Or (Not m_bConfirm)) Then Exit Sub
-            Dim dev As ClsDevice
-            For Each zone As ClsZone In g_Zones
-                For Each dev In zone.devices
-                    If (dev.stat And ClsLanrorexFire.DEVSTAT.DEVSTAT_FIRE) <> 0 Then
-                        dev.bIsConfirm = True
-                    End If
-
-                    If (dev.stat And ClsLanrorexFire.DEVSTAT.DEVSTAT_SWITCH) <> 0 Then
-                        ' Only switch devices whose type id is 12 through 18 are marked confirmed.
-                        If (dev.DeviceTypeID) > 11 And (dev.DeviceTypeID < 19) Then
+                ' The loop runs only when the confirmation above passed. stat is a bit set, so each
+                ' state is tested with And.
+                Dim dev As ClsDevice
+                For Each zone As ClsZone In g_Zones
+                    For Each dev In zone.devices
+                        If (dev.stat And ClsLanrorexFire.DEVSTAT.DEVSTAT_FIRE) <> 0 Then
                             dev.bIsConfirm = True
                         End If
-                    End If
+
+                        If (dev.stat And ClsLanrorexFire.DEVSTAT.DEVSTAT_SWITCH) <> 0 Then
+                            ' Only switch devices whose type id is 12 through 18 are marked confirmed.
+                            If (dev.DeviceTypeID) > 11 And (dev.DeviceTypeID < 19) Then
+                                dev.bIsConfirm = True
+                            End If
+                        End If
+                    Next
                 Next
-            Next
+            End If
 
         Catch ex As Exception
 
