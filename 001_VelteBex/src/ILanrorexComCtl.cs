@@ -3,11 +3,11 @@ namespace VelteBex
     using System.Runtime.InteropServices;
 
     /// <summary>
-    /// COM import of the panel control's dispatch interface. TypeLibType 0x1040 marks it dual and
+    /// COM import of the panel control's dispatch interface. Its TypeLibType marks it dual and
     /// dispatchable, so members are bound by DispId; changing a DispId or parameter order breaks
     /// calls into the component.
     /// </summary>
-    [Guid("3ED420B1-E965-4451-976A-A233E1FC6FE7"), TypeLibType((short) 0x1040), ComImport]
+    [Guid("3ED420B1-E965-4451-976A-A233E1FC6FE7"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface ILanrorexComCtl
     {
         /// <summary>
@@ -50,35 +50,35 @@ namespace VelteBex
         [DispId(15)]
         void StartQuery([In] byte nControllerID, [In] byte nType, [In] byte Reserved, ref int pResult);
         /// <summary>
-        /// DispIds skip 3, 0x11 and 0x12; new members must not reuse an existing id.
+        /// DispIds skip 3, 17 and 18; new members must not reuse an existing id.
         /// </summary>
-        [DispId(0x10)]
+        [DispId(16)]
         void IsOpened(out int pResult);
-        [DispId(0x13)]
+        [DispId(19)]
         void DownRepeater([In] byte nControllerID, [In] byte nAddress, [MarshalAs(UnmanagedType.BStr), In] string bstrDevice, [MarshalAs(UnmanagedType.BStr), In] string bstrDesption, out int pResult);
         [DispId(20)]
         void UpRepeater([In] byte nControllerID, [In] byte nAddress, [MarshalAs(UnmanagedType.BStr)] out string pbstrDevice, [MarshalAs(UnmanagedType.BStr)] out string pbstrDesption, out int pResult);
-        [DispId(0x15)]
+        [DispId(21)]
         void DownNode([In] byte nControllerID, [In] byte nAddress, [MarshalAs(UnmanagedType.BStr), In] string bstrDevice, [MarshalAs(UnmanagedType.BStr), In] string bstrDesption, out int pResult);
-        [DispId(0x16)]
+        [DispId(22)]
         void UpNode([In] byte nControllerID, [In] byte nAddress, [MarshalAs(UnmanagedType.BStr)] out string bstrDevice, [MarshalAs(UnmanagedType.BStr)] out string bstrDesption, out int pResult);
-        [DispId(0x17)]
+        [DispId(23)]
         void MuteController([In] byte nControllerID, out int pResult);
-        [DispId(0x18)]
+        [DispId(24)]
         void DownManualKey([In] byte nControllerID, [In] byte nLoop, [In] byte nKeyGroup, [In] byte nKeyAddress, [MarshalAs(UnmanagedType.BStr), In] string bstrDeviceID, out int pResult);
-        [DispId(0x19)]
+        [DispId(25)]
         void UpManualKey([In] byte nControllerID, [In] byte nLoop, [In] byte nKeyGroup, [In] byte nKeyAddress, [MarshalAs(UnmanagedType.BStr)] out string pbstrDeviceID, out int pResult);
-        [DispId(0x1a)]
+        [DispId(26)]
         void DownZone([In] byte nControllerID, [In] short nZoneNo, [MarshalAs(UnmanagedType.BStr), In] string bstrDescription, out int pResult);
-        [DispId(0x1b)]
+        [DispId(27)]
         void UpZone([In] byte nControllerID, [In] short nZoneNo, [MarshalAs(UnmanagedType.BStr)] out string pbstrDescription, out int pResult);
-        [DispId(0x1c)]
+        [DispId(28)]
         void ClearDefinition([In] byte nControllerID, [In] byte nType, out int pResult);
         /// <summary>
         /// Parameters here lack In attributes and the result is ref, so the variable must be
         /// assigned before the call.
         /// </summary>
-        [DispId(0x1d)]
+        [DispId(29)]
         void DownTitle(byte nControllerID, [MarshalAs(UnmanagedType.BStr)] string bstrTitle, ref int lResult);
         /// <summary>
         /// All string parameters are ref BSTRs; pass initialised strings, since the component may
@@ -86,37 +86,37 @@ namespace VelteBex
         /// </summary>
         [DispId(30)]
         void UpRunRecord(int nIndex, byte nType, [MarshalAs(UnmanagedType.BStr)] ref string pRecordType, [MarshalAs(UnmanagedType.BStr)] ref string pbstrOccurTime, [MarshalAs(UnmanagedType.BStr)] ref string pbstrDeviceID, [MarshalAs(UnmanagedType.BStr)] ref string pbstrDescription, ref int plResult);
-        [DispId(0x1f)]
+        [DispId(31)]
         void SetControllerDelay(byte nControllerID, byte nDelayTime, ref int pResult);
-        [DispId(0x20)]
+        [DispId(32)]
         void UpLDDeviceCurrent(byte nControllerID, byte nLoop, byte nAddress, ref int lCurrent, ref int pResult);
-        [DispId(0x21)]
+        [DispId(33)]
         void UpMultiKz(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, ref short pProp, [MarshalAs(UnmanagedType.BStr)] ref string pbstrDeviceID, [MarshalAs(UnmanagedType.BStr)] ref string pbstrDescription, ref int pResult);
         /// <summary>
         /// The controller argument is named nController here, not nControllerID, but it fills the
         /// same leading slot.
         /// </summary>
-        [DispId(0x22)]
+        [DispId(34)]
         void DownMultiKz(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, byte nProp, [MarshalAs(UnmanagedType.BStr)] string bstrDeviceID, [MarshalAs(UnmanagedType.BStr)] string bstrDescription, ref int pResult);
-        [DispId(0x23)]
+        [DispId(35)]
         void DownTelKey(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, [MarshalAs(UnmanagedType.BStr)] string bstrDeviceID, ref int pResult);
-        [DispId(0x24)]
+        [DispId(36)]
         void DownBroadKey(byte nController, byte nLoop, byte nKeyGroup, byte nKeyAddress, [MarshalAs(UnmanagedType.BStr)] string bstrDeviceID, ref int pResult);
-        [DispId(0x25)]
+        [DispId(37)]
         void UpTelKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, [MarshalAs(UnmanagedType.BStr)] ref string pbstrDeviceID, ref int pResult);
-        [DispId(0x26)]
+        [DispId(38)]
         void UpBroadKey(byte nControllerID, byte nLoop, byte nKeyGroup, byte nKeyAddress, [MarshalAs(UnmanagedType.BStr)] ref string pbstrDeviceID, ref int pResult);
-        [DispId(0x27)]
+        [DispId(39)]
         void DownArray([In] byte nControllerID, [In] byte nPos, [MarshalAs(UnmanagedType.BStr), In] string bstrLang, out int pResult);
         [DispId(40)]
         void DownNote([In] byte nControllerID, [In] byte nType, [In] byte nPos, [MarshalAs(UnmanagedType.BStr), In] string bstrContend, out int pResult);
-        [DispId(0x29)]
+        [DispId(41)]
         void DownDevName([In] byte nControllerID, [In] short nNo, [MarshalAs(UnmanagedType.BStr), In] string bstrDescription, out int pResult);
-        [DispId(0x2a)]
+        [DispId(42)]
         void UpDevName([In] byte nControllerID, [In] short nNo, [MarshalAs(UnmanagedType.BStr)] out string pbstrDescription, out int pResult);
-        [DispId(0x2b)]
+        [DispId(43)]
         void PrintNote([In] byte nType, [MarshalAs(UnmanagedType.BStr), In] string bstrInput, out int pResult);
-        [DispId(0x2c)]
+        [DispId(44)]
         void ConfirmAlarm([In] byte nControllerID, out int pResult);
     }
 }

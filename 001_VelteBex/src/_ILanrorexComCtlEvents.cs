@@ -3,10 +3,10 @@ namespace VelteBex
     using System.Runtime.InteropServices;
 
     /// <summary>
-    /// Source (event) interface: InterfaceType 2 means dispinterface-only, so the component raises
+    /// Source (event) interface: InterfaceIsIDispatch means dispinterface-only, so the component raises
     /// AlarmEvent through IDispatch by DispId 1.
     /// </summary>
-    [Guid("DF53D813-057F-4936-BFE7-2067E727D1BA"), InterfaceType((short) 2), TypeLibType((short) 0x1000), ComImport]
+    [Guid("DF53D813-057F-4936-BFE7-2067E727D1BA"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _ILanrorexComCtlEvents
     {
         /// <summary>

@@ -22,11 +22,9 @@ namespace VelteBex
     /// </summary>
     private void Init()
     {
-      IConnectionPoint connectionPoint = null;
       Guid eventsIid = new Guid("DF53D813-057F-4936-BFE7-2067E727D1BA");
       // If the control exposes no such connection point, this call fails and the add throws.
-      m_ConnectionPointContainer.FindConnectionPoint(ref eventsIid, out connectionPoint);
-      m_ConnectionPoint = connectionPoint;
+      m_ConnectionPointContainer.FindConnectionPoint(ref eventsIid, out m_ConnectionPoint);
       m_aEventSinkHelpers = new ArrayList();
     }
 

@@ -13,14 +13,12 @@ namespace VelteBex
     public _ILanrorexComCtlEvents_AlarmEventEventHandler m_AlarmEventDelegate;
     public int m_dwCookie;
 
-    public void AlarmEvent(byte a, int b, int c, string d, int e)
+    public void AlarmEvent(byte nCom, int nControllerID, int nEventType, string bstrDeviceID, int Value)
     {
       // With no delegate set, an event arriving from the control is silently dropped.
       if (m_AlarmEventDelegate != null)
       {
-        m_AlarmEventDelegate(a, b, c, d, e);
-        return;
-
+        m_AlarmEventDelegate(nCom, nControllerID, nEventType, bstrDeviceID, Value);
       }
     }
 
