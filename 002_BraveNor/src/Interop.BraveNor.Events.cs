@@ -100,9 +100,7 @@ namespace BraveNor
 		/// <summary>
 		/// Unadvises every helper still listed and releases the connection point.
 		/// </summary>
-#pragma warning disable 465
-		void Finalize() {
-#pragma warning restore 465
+		void UnadviseAll() {
 			lock(this) {
 				try {
 					if(m_ConnectionPoint != null) {

@@ -35,34 +35,34 @@ namespace BraveNor
 		/// This callback fires on every advised helper. The null check makes helpers created for
 		/// other event kinds drop it, so a handler is invoked once per time it was added.
 		/// </summary>
-		public void OnFireSystemEvent(Int16 a, Int16 b, Int32 c) {
+		public void OnFireSystemEvent(Int16 nControllerId, Int16 nEventType, Int32 lValue) {
 			if(m_OnFireSystemEventDelegate != null)
-				m_OnFireSystemEventDelegate(a, b, c);
+				m_OnFireSystemEventDelegate(nControllerId, nEventType, lValue);
 		}
  
-		public void OnFireDeviceEvent(Int16 a, string b, string c, Int16 d, string e, string f, string g, Int16 h) {
+		public void OnFireDeviceEvent(Int16 nControllerId, string bstrDeviceId, string bstrDescription, Int16 nStatus, string bstrDeviceTypeName, string bstrZoneDescription, string bstrDeviceLoopCode, Int16 nDevProperty) {
 			if(m_OnFireDeviceEventDelegate != null)
-				m_OnFireDeviceEventDelegate(a, b, c, d, e, f, g, h);
+				m_OnFireDeviceEventDelegate(nControllerId, bstrDeviceId, bstrDescription, nStatus, bstrDeviceTypeName, bstrZoneDescription, bstrDeviceLoopCode, nDevProperty);
 		}
  
-		public void OnFireCommandEvent(Int16 a, string b, Int32 c) {
+		public void OnFireCommandEvent(Int16 nControllerId, string bstrCommandName, Int32 lValue) {
 			if(m_OnFireCommandEventDelegate != null)
-				m_OnFireCommandEventDelegate(a, b, c);
+				m_OnFireCommandEventDelegate(nControllerId, bstrCommandName, lValue);
 		}
  
-		public void OnFireSyslogEvent(string a, string b, string c, string d, string e) {
+		public void OnFireSyslogEvent(string bstrUser, string bstrAction, string bstrContent, string bstrCnt, string bstrAtime) {
 			if(m_OnFireSyslogEventDelegate != null)
-				m_OnFireSyslogEventDelegate(a, b, c, d, e);
+				m_OnFireSyslogEventDelegate(bstrUser, bstrAction, bstrContent, bstrCnt, bstrAtime);
 		}
  
-		public void OnBeamInformationEvent(string a) {
+		public void OnBeamInformationEvent(string bstrInformation) {
 			if(m_OnBeamInformationEventDelegate != null)
-				m_OnBeamInformationEventDelegate(a);
+				m_OnBeamInformationEventDelegate(bstrInformation);
 		}
  
-		public void OnDeviceValue(Int16 a, Int32 b, Int32 c, Int16 d) {
+		public void OnDeviceValue(Int16 nControllerId, Int32 nLoop, Int32 nAddress, Int16 nValue) {
 			if(m_OnDeviceValueDelegate != null)
-				m_OnDeviceValueDelegate(a, b, c, d);
+				m_OnDeviceValueDelegate(nControllerId, nLoop, nAddress, nValue);
 		}
 		/// <summary>
 		/// The constructor is internal, so helpers are created only by the provider in this
@@ -107,14 +107,12 @@ namespace BraveNor
 		 private IConnectionPoint m_ConnectionPoint;
  
 		 /// <summary>
-		 /// This looks up the connection point for the event interface using the interface IID
-		 /// built from these bytes. It also starts a fresh, empty helper list.
+		 /// This looks up the connection point for the event interface using the interface IID.
+		 /// It also starts a fresh, empty helper list.
 		 /// </summary>
 		 void Init() {
-			IConnectionPoint pCP = null;
-			Guid guid = new Guid(new byte[]{(byte)0x3c, (byte)0xbe, (byte)0x69, (byte)0x83, (byte)0xad, (byte)0x7b, (byte)0x7f, (byte)0x4c, (byte)0xa0, (byte)0x62, (byte)0x6e, (byte)0xcb, (byte)0xfb, (byte)0x53, (byte)0x4b, (byte)0x77});
-			m_ConnectionPointContainer.FindConnectionPoint(ref guid, out pCP);
-			m_ConnectionPoint = (IConnectionPoint)pCP;
+			Guid guid = new Guid("8369BE3C-7BAD-4C7F-A062-6ECBFB534B77");
+			m_ConnectionPointContainer.FindConnectionPoint(ref guid, out m_ConnectionPoint);
 
 			m_aEventSinkHelpers = new ArrayList();
 		 }
@@ -129,11 +127,9 @@ namespace BraveNor
 			lock(this) {
 				if(m_ConnectionPoint == null) Init();
 				_ILanrorexFireApiCtlEvents_SinkHelper helper = new _ILanrorexFireApiCtlEvents_SinkHelper();
-				int cookie = 0;
 				// The helper is advised before it is added to the list. If Advise throws, the
 				// helper is never listed, so there is nothing left to remove later.
-				m_ConnectionPoint.Advise(helper, out cookie);
-				helper.m_dwCookie = cookie;
+				m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
 				helper.m_OnFireSystemEventDelegate = handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -178,9 +174,7 @@ namespace BraveNor
 			lock(this) {
 				if(m_ConnectionPoint == null) Init();
 				_ILanrorexFireApiCtlEvents_SinkHelper helper = new _ILanrorexFireApiCtlEvents_SinkHelper();
-				int cookie = 0;
-				m_ConnectionPoint.Advise(helper, out cookie);
-				helper.m_dwCookie = cookie;
+				m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
 				helper.m_OnFireDeviceEventDelegate = handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -210,9 +204,7 @@ namespace BraveNor
 			lock(this) {
 				if(m_ConnectionPoint == null) Init();
 				_ILanrorexFireApiCtlEvents_SinkHelper helper = new _ILanrorexFireApiCtlEvents_SinkHelper();
-				int cookie = 0;
-				m_ConnectionPoint.Advise(helper, out cookie);
-				helper.m_dwCookie = cookie;
+				m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
 				helper.m_OnFireCommandEventDelegate = handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -242,9 +234,7 @@ namespace BraveNor
 			lock(this) {
 				if(m_ConnectionPoint == null) Init();
 				_ILanrorexFireApiCtlEvents_SinkHelper helper = new _ILanrorexFireApiCtlEvents_SinkHelper();
-				int cookie = 0;
-				m_ConnectionPoint.Advise(helper, out cookie);
-				helper.m_dwCookie = cookie;
+				m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
 				helper.m_OnFireSyslogEventDelegate = handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -274,9 +264,7 @@ namespace BraveNor
 			lock(this) {
 				if(m_ConnectionPoint == null) Init();
 				_ILanrorexFireApiCtlEvents_SinkHelper helper = new _ILanrorexFireApiCtlEvents_SinkHelper();
-				int cookie = 0;
-				m_ConnectionPoint.Advise(helper, out cookie);
-				helper.m_dwCookie = cookie;
+				m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
 				helper.m_OnBeamInformationEventDelegate = handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -306,9 +294,7 @@ namespace BraveNor
 			lock(this) {
 				if(m_ConnectionPoint == null) Init();
 				_ILanrorexFireApiCtlEvents_SinkHelper helper = new _ILanrorexFireApiCtlEvents_SinkHelper();
-				int cookie = 0;
-				m_ConnectionPoint.Advise(helper, out cookie);
-				helper.m_dwCookie = cookie;
+				m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
 				helper.m_OnDeviceValueDelegate = handler;
 				m_aEventSinkHelpers.Add(helper);
 			}
@@ -344,7 +330,7 @@ namespace BraveNor
 		 }
 
 		public void Dispose () {
-			Finalize();
+			UnadviseAll();
 			GC.SuppressFinalize(this);
 		}
 	}
@@ -361,11 +347,11 @@ namespace BraveNor
 	using System.Runtime.InteropServices.ComTypes;
  
 	/// <summary>
-	/// TypeLibType 2 marks the coclass as creatable. The ComSourceInterfaces string is a list of
+	/// FCanCreate marks the coclass as creatable. The ComSourceInterfaces string is a list of
 	/// event interface names ended by a double null. The runtime uses it to connect this class's
 	/// events to the server's outgoing interface.
 	/// </summary>
-	[ComImport, Guid("137226BC-29B4-4158-ABF0-5E78D77933BA"), TypeLibType(2), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("BraveNor._ILanrorexFireApiCtlEvents\0\0")] 
+	[ComImport, Guid("137226BC-29B4-4158-ABF0-5E78D77933BA"), TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("BraveNor._ILanrorexFireApiCtlEvents\0\0")] 
 	public class LanrorexFireApiCtlClass : ILanrorexFireApiCtl, LanrorexFireApiCtl, _ILanrorexFireApiCtlEvents_Event 
 	{
 		/// <summary>
@@ -504,11 +490,11 @@ namespace BraveNor
 	using System.Runtime.CompilerServices;
  
 	/// <summary>
-	/// TypeLibType 4160 is FDual plus FDispatchable, so the interface can be called both through
+	/// FDual plus FDispatchable lets the interface be called both through
 	/// its vtable and through IDispatch. The method order and the DispIds must match the server's
 	/// type library. The class above declares the same DispIds and has to stay in step with them.
 	/// </summary>
-	[ComImport, Guid("FDF21F69-63AD-48B2-A5A5-D47CCFDA79FB"), TypeLibType(4160)]
+	[ComImport, Guid("FDF21F69-63AD-48B2-A5A5-D47CCFDA79FB"), TypeLibType(TypeLibTypeFlags.FDual | TypeLibTypeFlags.FDispatchable)]
 	public interface ILanrorexFireApiCtl 
 	{
 		/// <summary>

@@ -27,10 +27,10 @@ namespace BraveNor.Tests
 
         private static void ConnectToNoServer(LanrorexFireApiCtl ctl)
         {
-            var l = new TcpListener(IPAddress.Loopback, 0);
-            l.Start();
-            int port = ((IPEndPoint)l.LocalEndpoint).Port;
-            l.Stop();
+            var listener = new TcpListener(IPAddress.Loopback, 0);
+            listener.Start();
+            int port = ((IPEndPoint)listener.LocalEndpoint).Port;
+            listener.Stop();
             int result;
             ctl.ConnectToServer("127.0.0.1:" + port, "user", "password", "", 0, out result);
             Assert.NotEqual(0, result);
@@ -70,14 +70,14 @@ namespace BraveNor.Tests
             try
             {
                 int calls = 0;
-                _ILanrorexFireApiCtlEvents_OnFireSystemEventEventHandler h = (c, t, v) => calls++;
-                ctl.OnFireSystemEvent += h;
-                ctl.OnFireSystemEvent += h;
+                _ILanrorexFireApiCtlEvents_OnFireSystemEventEventHandler handler = (c, t, v) => calls++;
+                ctl.OnFireSystemEvent += handler;
+                ctl.OnFireSystemEvent += handler;
                 ConnectToNoServer(ctl);
                 Pump(() => calls >= 2);
                 Assert.Equal(2, calls);
 
-                ctl.OnFireSystemEvent -= h;       // one of the two (not the last handler)
+                ctl.OnFireSystemEvent -= handler;       // one of the two (not the last handler)
                 ConnectToNoServer(ctl);
                 Pump(() => calls >= 3);
                 Assert.Equal(3, calls);
