@@ -1,5 +1,5 @@
 Friend Class ClsQueue
-    Private ArrayList(1000) As Integer
+    Private mItems(1000) As Integer
     Private mCount As Integer
     Private mpoint As Integer = 0
     ''' <summary>
@@ -10,19 +10,19 @@ Friend Class ClsQueue
     Sub Add(ByRef nIndex As Integer)
         Dim i As Integer
         For i = 0 To mCount - 1
-            If ArrayList(i) = nIndex Then
+            If mItems(i) = nIndex Then
                 Exit Sub
             End If
         Next
         mCount += 1
-        ArrayList(mCount - 1) = nIndex
+        mItems(mCount - 1) = nIndex
     End Sub
 
     Sub Clear()
         Dim i As Integer
         ' Only the used slots are zeroed. Point also restarts at 0.
         For i = 0 To mCount - 1
-            ArrayList(i) = 0
+            mItems(i) = 0
         Next
         mCount = 0
         mpoint = 0
@@ -38,7 +38,7 @@ Friend Class ClsQueue
 
     End Sub
     Function Item() As Integer
-        Item = ArrayList(mpoint)
+        Item = mItems(mpoint)
     End Function
     Public Property Count() As Object
         Get

@@ -154,14 +154,10 @@ Friend Class ClsLanrorexFire
 	'连接到服务器
 	Public Function ConnectToServer(ByRef strServer As String, ByRef strUser As String, ByRef strPasswd As String) As Boolean
 		Dim errorid As Integer
-		Dim server, user, password As String
-		server = strServer
-		user = strUser
-		password = strPasswd
 		MsgBox("Begin Connecting!", MsgBoxStyle.OkOnly, "Information")
 		' The MsgBox above blocks until it is dismissed, so the connect call waits for the
 		' operator.
-		gstapi.ConnectToServer(server, user, password, "TEST", 556677, errorid)
+		gstapi.ConnectToServer(strServer, strUser, strPasswd, "TEST", 556677, errorid)
 		ConnectToServer = IIf(errorid = 0, True, False)
 	End Function
 	Public Function DisConnectToServer() As Boolean

@@ -48,7 +48,7 @@ Friend Class FrmCntOpt
 		' The local alarm state is cleared before the controller check, so the sound stops even
 		' when no controller is selected or the confirmation is declined.
 		FrmMain.m_bmute = True
-		Call PlaySound(0, 0, 1)
+		Call PlaySound(0, 0, SND_ASYNC)
 		FrmMain.m_soundfile = ""
 		FrmMain.m_soundstat = ClsLanrorexFire.DEVSTAT.DEVSTAT_NORMAL
 		

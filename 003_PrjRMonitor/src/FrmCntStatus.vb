@@ -125,7 +125,7 @@ Friend Class FrmCntStatus
                 FrmMain.ResizeNote()
                 FrmMain.FrameNote.Visible = False
             End If
-            VB6.ShowForm(FrmConfirm, 1, FrmMain)
+            VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, FrmMain)
             If FrmMain.m_bconfirmok = True Then
                 ' The address from the row text must fit in a byte, 0 to 255; otherwise sent stays
                 ' False and the failure is told.
@@ -166,7 +166,7 @@ Friend Class FrmCntStatus
                     FrmMain.ResizeNote()
                     FrmMain.FrameNote.Visible = False
                 End If
-                VB6.ShowForm(FrmConfirm, 1, FrmMain)
+                VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, FrmMain)
                 If FrmMain.m_bconfirmok = True Then
                     If FrmMain.m_nZoneType = 1 Or FrmMain.m_nZoneType = 3 Then
                         sent = g_FireApi.SetControllerState(CInt(ItmX.Text), Me._Check1_0.CheckState, Me._Check1_1.CheckState, Me._Check1_2.CheckState)

@@ -23,7 +23,7 @@ Friend Class FrmHistory
         ' Any error ends the export at herror, which says so.
         On Error GoTo herror
         Dim fname As String
-        Dim ob, wb As Object
+        Dim excelApp, sheet As Object
         '获取文件名
         With CommonDialogSave
             .Filter = "Excel (*.xls)|*.xls"
@@ -34,10 +34,9 @@ Friend Class FrmHistory
             MsgBox("Please choose the file name", MsgBoxStyle.OkOnly, "Information")
             Exit Sub
         Else
-            ob = Nothing
-            ob = CreateObject("Excel.Application")
+            excelApp = CreateObject("Excel.Application")
 
-            If ob Is Nothing Then
+            If excelApp Is Nothing Then
                 MsgBox("No excel,can't complete!", MsgBoxStyle.OkOnly, "Information")
                 Exit Sub
             End If
@@ -49,26 +48,26 @@ Friend Class FrmHistory
                 Exit Sub
             End If
 
-            ob.Workbooks.Open(fname)
+            excelApp.Workbooks.Open(fname)
             ' The template must contain a sheet named CRTLog.
-            wb = ob.Worksheets("CRTLog")
-            If wb Is Nothing Then
+            sheet = excelApp.Worksheets("CRTLog")
+            If sheet Is Nothing Then
                 MsgBox("No sheet in excel", MsgBoxStyle.OkOnly, "Information")
             Else
                 '把List中的项目拷贝到EXCEL表格指定的智能单元格
-                Call exportlogtoexcel(wb)
-                wb = Nothing
+                Call exportlogtoexcel(sheet)
+                sheet = Nothing
                 '保存EXCEL文件
                 If Dir(fname) <> "" Then
                     ' The existing copy is removed so SaveAs writes to a free path under the same
                     ' name.
                     System.IO.File.Delete(fname)
                 End If
-                ob.activeworkbook.Saveas(fname)
+                excelApp.activeworkbook.Saveas(fname)
                 '关闭EXCEL
-                ob.activeworkbook.Close(True)
-                ob.Quit()
-                ob = Nothing
+                excelApp.activeworkbook.Close(True)
+                excelApp.Quit()
+                excelApp = Nothing
             End If
         End If
         Exit Sub
@@ -216,7 +215,7 @@ herror:
         End Try
     End Sub
 
-    Private Sub exportlogtoexcel(ByRef ob As Object)
+    Private Sub exportlogtoexcel(ByRef sheet As Object)
         Dim itmx As ListViewItem
         Dim i As Integer
 
@@ -231,11 +230,11 @@ herror:
             Me.PrgBar.Minimum = 0
             Me.PrgBar.Maximum = Me.ListView1.Items.Count
             For Each itmx In Me.ListView1.Items
-                ob.cells(i, 1) = Me.ListView1.Items(i - 3).Text
-                ob.cells(i, 2) = itmx.SubItems(1).Text
-                ob.cells(i, 3) = itmx.SubItems(2).Text
-                ob.cells(i, 4) = itmx.SubItems(3).Text
-                ob.cells(i, 5) = itmx.SubItems(4).Text
+                sheet.cells(i, 1) = Me.ListView1.Items(i - 3).Text
+                sheet.cells(i, 2) = itmx.SubItems(1).Text
+                sheet.cells(i, 3) = itmx.SubItems(2).Text
+                sheet.cells(i, 4) = itmx.SubItems(3).Text
+                sheet.cells(i, 5) = itmx.SubItems(4).Text
                 i = i + 1
                 Me.PrgBar.Value = i - 3
             Next

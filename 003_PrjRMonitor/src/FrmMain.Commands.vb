@@ -11,9 +11,6 @@ Partial Friend Class FrmMain
     Inherits System.Windows.Forms.Form
 
 
-#Region "Fields"
-
-#End Region
 #Region "Methods"
 
     Private Sub TimerFlash_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerFlash.Tick
@@ -584,7 +581,7 @@ Partial Friend Class FrmMain
             ' The device address is DeviceNumber followed by a two-digit type id. For example,
             ' number 105 with type 7 gives "10507". The state codes are 0 here, 1 for stop, 2 for
             ' isolate and 3 for release.
-            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 0)
+            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_START)
             If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End If
     End Sub
@@ -593,7 +590,7 @@ Partial Friend Class FrmMain
         On Error Resume Next
         If m_bConfirm Then FrmConfirm.ShowDialog()
         If m_bconfirmok Or (Not m_bConfirm) Then
-            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 1)
+            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_STOP)
             If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End If
     End Sub
@@ -603,7 +600,7 @@ Partial Friend Class FrmMain
         If m_bConfirm Then FrmConfirm.ShowDialog()
         If m_bconfirmok Or (Not m_bConfirm) Then
 
-            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 3)
+            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_RELEASEISO)
             If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
         End If
     End Sub
@@ -613,7 +610,7 @@ Partial Friend Class FrmMain
         If m_bConfirm Then FrmConfirm.ShowDialog()
         If m_bconfirmok Or (Not m_bConfirm) Then
 
-            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), 2)
+            Dim sent As Boolean = g_FireApi.SetDeviceState(g_SelDev.controllerid, g_SelDev.DeviceNumber & Format(g_SelDev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_ISOLATION)
             If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
 
         End If
@@ -654,7 +651,7 @@ Partial Friend Class FrmMain
                 ' Confirming mutes the alarm and clears the pending sound before the confirm
                 ' command goes to the controller selected in ComCnt.
                 m_bmute = True
-                PlaySound(0, 0, 1)
+                PlaySound(0, 0, SND_ASYNC)
                 m_soundfile = ""
                 m_soundstat = ClsLanrorexFire.DEVSTAT.DEVSTAT_NORMAL
                 g_FireApi.ConfirmAlarm(ComCnt.Text)

@@ -12,9 +12,6 @@ Imports System.Threading
 Partial Class FrmMain
 	Inherits System.Windows.Forms.Form
 
-#Region "Windows 窗体设计器生成的代码 "
-#End Region
-
 	Public Sub SetDeviceEvent()
 		On Error Resume Next
 		ListNote.Items.Clear()
@@ -131,7 +128,7 @@ Partial Class FrmMain
 					End If
 					' And binds tighter than Or, so this counts as a fault when bit 256 is set or
 					' when stat is 4096 or more, whatever its other bits.
-					If dev.stat And 256 Or dev.stat >= 4096 Then
+					If dev.stat And ClsLanrorexFire.DEVSTAT.DEVSTAT_FAULT Or dev.stat >= ClsLanrorexFire.DEVSTAT.DEVSTAT_FAULTDAMAGE Then
 						If strType = "Fault" Then
 							AddDevEvent(dev)
 						End If

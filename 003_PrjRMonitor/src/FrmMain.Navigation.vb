@@ -407,7 +407,7 @@ Partial Friend Class FrmMain
             ' The mute flag is set, and the pending sound file and status are cleared, before the
             ' panel given in ComCnt is told to mute.
             m_bmute = True
-            PlaySound(CStr(0), 0, 1)
+            PlaySound(CStr(0), 0, SND_ASYNC)
 
             m_soundfile = ""
 
@@ -440,7 +440,7 @@ Partial Friend Class FrmMain
 
                     HideFirstAlarm()
 
-                    PlaySound(CStr(0), 0, 0)
+                    PlaySound(CStr(0), 0, SND_SYNC)
 
                     m_soundfile = ""
 

@@ -6,9 +6,6 @@ Imports BraveNor
 Partial Class FrmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Windows 窗体设计器生成的代码 "
-#End Region
-
     ''' <summary>
     ''' Shows the details window beside the device under the pointer, or hides it when there is
     ''' none.
@@ -55,7 +52,7 @@ Partial Class FrmMain
                 End If
                 ' Only X and Y are set, so the window keeps its own size.
                 FrmDevice.SetBounds(CInt(TwipsToPixelsX(Leftt)), CInt(TwipsToPixelsY(Topp)), 0, 0, BoundsSpecified.X Or BoundsSpecified.Y)
-                ShowForm(FrmDevice, 0, Me)
+                ShowForm(FrmDevice, FormShowConstants.Modeless, Me)
             End If
         Else
             ' When the pointer leaves every device, the details window is hidden and its timer
@@ -412,10 +409,9 @@ Partial Class FrmMain
 
     Private Sub FrmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
-            Dim bogno As String = CStr(0)
             TimerRemote.Enabled = False
             StopClient()
-            PlaySound(bogno, 0, 0)
+            PlaySound(CStr(0), 0, SND_SYNC)
             g_FireApi.DisConnectToServer()
             ' A second disconnect is tried if the first one left the connection open.
             If g_FireApi.IsConnected() Then

@@ -19,20 +19,20 @@ Partial Friend Class FrmMain
             Case 1 ' 属性
                 On Error Resume Next
                 FrmProperty.SetDevice(g_SelDev)
-                VB6.ShowForm(FrmProperty, 0, Me)
+                VB6.ShowForm(FrmProperty, VB6.FormShowConstants.Modeless, Me)
                 On Error GoTo 0
             Case 3 ' Reset设备
                 On Error Resume Next
                 If m_bConfirm Then
-                    ' Style 1 shows the form modally, so m_bconfirmok is read only after
+                    ' The form is shown modally, so m_bconfirmok is read only after
                     ' FrmConfirm has closed.
-                    VB6.ShowForm(FrmConfirm, 1, Me)
+                    VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, Me)
                 End If
                 If m_bconfirmok Or m_bConfirm = False Then
                     ' The address string is the device number followed by the type ID padded to
                     ' two digits, so device number 105 with type 3 gives "10503". CByte fails
                     ' above 255, and Resume Next then skips the call, so sent stays False.
-                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(0))
+                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_START)
                     ' Restarting the count keeps confirmation off for another 15 timer ticks, if
                     ' it is currently off; a command not sent is told instead.
                     If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
@@ -41,30 +41,30 @@ Partial Friend Class FrmMain
             Case 4 ' Disable设备
                 On Error Resume Next
                 If m_bConfirm Then
-                    VB6.ShowForm(FrmConfirm, 1, Me)
+                    VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, Me)
                 End If
                 If m_bconfirmok Or m_bConfirm = False Then
-                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(1))
+                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_STOP)
                     If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
                 End If
                 On Error GoTo 0
             Case 5
                 On Error Resume Next
                 If m_bConfirm Then
-                    VB6.ShowForm(FrmConfirm, 1, Me)
+                    VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, Me)
                 End If
                 If m_bconfirmok Or m_bConfirm = False Then
-                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(2))
+                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_ISOLATION)
                     If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
                 End If
                 On Error GoTo 0
             Case 6
                 On Error Resume Next
                 If m_bConfirm Then
-                    VB6.ShowForm(FrmConfirm, 1, Me)
+                    VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, Me)
                 End If
                 If m_bconfirmok Or m_bConfirm = False Then
-                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), CStr(g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00")), CByte(3))
+                    Dim sent As Boolean = g_FireApi.SetDeviceState(CByte(g_SelDev.controllerid), g_SelDev.DeviceNumber & VB6.Format(g_SelDev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_RELEASEISO)
                     If sent Then timecount = 0 Else MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
                 End If
                 On Error GoTo 0
@@ -72,7 +72,7 @@ Partial Friend Class FrmMain
             Case 8
                 On Error Resume Next
                 If m_bConfirm Then
-                    VB6.ShowForm(FrmConfirm, 1, Me)
+                    VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, Me)
                 End If
                 If m_bconfirmok Or m_bConfirm = False Then
                     ' lngStatus receives the value read for the selected loop and code.
@@ -288,14 +288,12 @@ Partial Friend Class FrmMain
                 'here is communication fail
             Else
                 StatusBar.Items.Item(0).Text = "System: Client is disconnect to Server."
-                Dim connectmsg As System.Object
-                connectmsg = "Client is disconnect to Server"
                 On Error Resume Next
-                FrmSysMsg.msg.Text = CStr(connectmsg)
+                FrmSysMsg.msg.Text = "Client is disconnect to Server"
                 ' The message form is shown only if hidden, so it is not reopened on every tick
-                ' while disconnected. Style 0 is modeless, so the timer keeps running.
+                ' while disconnected. Modeless, it lets the timer keep running.
                 If Not FrmSysMsg.Visible Then
-                    VB6.ShowForm(FrmSysMsg, 0, Me)
+                    VB6.ShowForm(FrmSysMsg, VB6.FormShowConstants.Modeless, Me)
                 End If
                 On Error GoTo 0
             End If

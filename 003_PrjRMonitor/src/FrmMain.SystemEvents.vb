@@ -171,7 +171,7 @@ Partial Friend Class FrmMain
             ' Muting and stopping the sound come first, so nothing keeps playing if a later step
             ' throws into the message box.
             m_bmute = True
-            PlaySound(0, 0, 1)
+            PlaySound(0, 0, SND_ASYNC)
             m_soundfile = ""
             m_soundstat = ClsLanrorexFire.DEVSTAT.DEVSTAT_NORMAL
             SetNormalZone()
@@ -240,7 +240,7 @@ Partial Friend Class FrmMain
                 Else
                     cnt.mcntstat = 0
                     m_bmute = True
-                    PlaySound(0, 0, 1)
+                    PlaySound(0, 0, SND_ASYNC)
                     m_soundfile = ""
                     m_soundstat = ClsLanrorexFire.DEVSTAT.DEVSTAT_NORMAL
                 End If
@@ -274,13 +274,13 @@ Partial Friend Class FrmMain
                         'Mute Controller
                         FrmMsgBox.SetMsgBoxText("Panel: " & .mConrollerID & " has been mute")
                         m_bmute = True
-                        PlaySound(0, 0, 1)
+                        PlaySound(0, 0, SND_ASYNC)
                         m_soundfile = ""
                         m_soundstat = ClsLanrorexFire.DEVSTAT.DEVSTAT_NORMAL
                     End If
                     If .mValue = 6 Then
                         m_bmute = True
-                        PlaySound(0, 0, 1)
+                        PlaySound(0, 0, SND_ASYNC)
                         m_soundfile = ""
                         m_soundstat = ClsLanrorexFire.DEVSTAT.DEVSTAT_NORMAL
                         btnStatus.Enabled = False
@@ -336,11 +336,11 @@ Partial Friend Class FrmMain
                             g_login = False
                             g_Download = False
                             g_FireApi.DisConnectToServer()
-                            MsgBox(str, 0, "Information")
-                            ' Style 1 shows the login form modally, so the code below runs after
+                            MsgBox(str, MsgBoxStyle.OkOnly, "Information")
+                            ' The login form is shown modally, so the code below runs after
                             ' it closes. If m_bCancle was set by then, the main form closes
                             ' instead of reconnecting.
-                            If FrmLogin.Visible = False Then VB6.ShowForm(FrmLogin, 1, Me)
+                            If FrmLogin.Visible = False Then VB6.ShowForm(FrmLogin, VB6.FormShowConstants.Modal, Me)
                             If m_bCancle = True Then
                                 Me.Close()
                                 Exit Sub
@@ -350,16 +350,16 @@ Partial Friend Class FrmMain
                             str = "Can't connect to the server"
                             StatusBar.Items(0).Text = "System:" + str
                             FrmSysMsgLogin.msg.Text = str
-                            ' Style 0 is modeless, so the message stays up while events keep
+                            ' Modeless, the message stays up while events keep
                             ' arriving.
-                            If FrmSysMsgLogin.Visible = False Then VB6.ShowForm(FrmSysMsgLogin, 0, Me)
+                            If FrmSysMsgLogin.Visible = False Then VB6.ShowForm(FrmSysMsgLogin, VB6.FormShowConstants.Modeless, Me)
                         Case 71
                             str = "Can't connect to the server"
                             StatusBar.Items(0).Text = "System:" + str
                             g_login = False
                             g_Download = False
                             g_FireApi.DisConnectToServer()
-                            VB6.ShowForm(FrmLogin, 1, Me)
+                            VB6.ShowForm(FrmLogin, VB6.FormShowConstants.Modal, Me)
                             If m_bCancle = True Then
                                 Me.Close()
                                 Exit Sub
@@ -392,7 +392,7 @@ Partial Friend Class FrmMain
                                 ' An empty m_soundfile is the condition for starting the fault
                                 ' sound. While it holds a path, repeated faults do not restart it.
                                 If m_soundfile = "" And m_bmute = False Then
-                                    PlaySound(My.Application.Info.DirectoryPath & "\data\Fault.wav", 0, 9)
+                                    PlaySound(My.Application.Info.DirectoryPath & "\data\Fault.wav", 0, SND_ASYNC Or SND_LOOP)
                                     m_soundfile = My.Application.Info.DirectoryPath & "\data\Fault.wav"
                                     m_bError = True
                                 End If
@@ -415,7 +415,7 @@ Partial Friend Class FrmMain
                     End If
                     If .mValue = 0 Then
                         'DownLoad OK;
-                        If Dir(My.Application.Info.DirectoryPath & "\Project\Client\config.xml", 0) = "" Then
+                        If Dir(My.Application.Info.DirectoryPath & "\Project\Client\config.xml", FileAttribute.Normal) = "" Then
                         Else
                             ' The tree is rebuilt only while logged in. The panel list and current
                             ' zone below are refreshed either way.

@@ -7,9 +7,6 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Partial Friend Class FrmMain
 	Inherits System.Windows.Forms.Form
 
-#Region "Windows Form 设计器生成的代码 "
-#End Region
-
 	Private Sub TimerDraw_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TimerDraw.Tick
 		Dim bWarning As Boolean
 		Dim bremotefault As Boolean
@@ -139,19 +136,19 @@ Partial Friend Class FrmMain
 			' changes.
 			If (m_soundstat And ClsLanrorexFire.DEVSTAT.DEVSTAT_FIRE) <> 0 Then
 				If m_soundfile <> My.Application.Info.DirectoryPath & "\data\Fire.wav" And m_bmute = False Then
-					PlaySound(My.Application.Info.DirectoryPath & "\data\Fire.wav", 0, &H9)
+					PlaySound(My.Application.Info.DirectoryPath & "\data\Fire.wav", 0, SND_ASYNC Or SND_LOOP)
 					m_soundfile = My.Application.Info.DirectoryPath & "\data\Fire.wav"
 				End If
 			Else
-				If (m_soundstat And 128) Or (m_soundstat = ClsLanrorexFire.DEVSTAT.DEVSTAT_TEST) Then
+				If (m_soundstat And ClsLanrorexFire.DEVSTAT.DEVSTAT_SWITCH) Or (m_soundstat = ClsLanrorexFire.DEVSTAT.DEVSTAT_TEST) Then
 					If m_soundfile <> My.Application.Info.DirectoryPath & "\data\Switch.wav" And m_bmute = False Then
-						PlaySound(My.Application.Info.DirectoryPath & "\data\Switch.wav", 0, &H9)
+						PlaySound(My.Application.Info.DirectoryPath & "\data\Switch.wav", 0, SND_ASYNC Or SND_LOOP)
 						m_soundfile = My.Application.Info.DirectoryPath & "\data\Switch.wav"
 					End If
 				Else
 					If (m_soundstat And ClsLanrorexFire.DEVSTAT.DEVSTAT_FAULT) <> 0 Then
 						If m_soundfile <> My.Application.Info.DirectoryPath & "\data\Fault.wav" And m_bmute = False Then
-							PlaySound(My.Application.Info.DirectoryPath & "\data\Fault.wav", 0, &H9)
+							PlaySound(My.Application.Info.DirectoryPath & "\data\Fault.wav", 0, SND_ASYNC Or SND_LOOP)
 							m_soundfile = My.Application.Info.DirectoryPath & "\data\Fault.wav"
 						End If
 					End If
@@ -201,19 +198,19 @@ Partial Friend Class FrmMain
 					If (bcntfault = True) Or (bVagiError = True) Then
 						If (m_soundstat And ClsLanrorexFire.DEVSTAT.DEVSTAT_FIRE) <> 0 Then
 							If m_soundfile <> My.Application.Info.DirectoryPath & "\data\Fire.wav" And m_bmute = False Then
-								PlaySound(My.Application.Info.DirectoryPath & "\data\Fire.wav", 0, &H9)
+								PlaySound(My.Application.Info.DirectoryPath & "\data\Fire.wav", 0, SND_ASYNC Or SND_LOOP)
 								m_soundfile = My.Application.Info.DirectoryPath & "\data\Fire.wav"
 							End If
 						Else
 							If (m_soundstat And ClsLanrorexFire.DEVSTAT.DEVSTAT_SWITCH) <> 0 Then
 								If m_soundfile <> My.Application.Info.DirectoryPath & "\data\Switch.wav" And m_bmute = False Then
-									PlaySound(My.Application.Info.DirectoryPath & "\data\Switch.wav", 0, &H9)
+									PlaySound(My.Application.Info.DirectoryPath & "\data\Switch.wav", 0, SND_ASYNC Or SND_LOOP)
 									m_soundfile = My.Application.Info.DirectoryPath & "\data\Switch.wav"
 								End If
 							Else
-								If (m_soundstat And 256) Or (m_soundstat > 256) Or (bcntfault = True) Then
+								If (m_soundstat And ClsLanrorexFire.DEVSTAT.DEVSTAT_FAULT) Or (m_soundstat > ClsLanrorexFire.DEVSTAT.DEVSTAT_FAULT) Or (bcntfault = True) Then
 									If m_soundfile <> My.Application.Info.DirectoryPath & "\data\Fault.wav" And m_bmute = False Then
-										PlaySound(My.Application.Info.DirectoryPath & "\data\Fault.wav", 0, &H9)
+										PlaySound(My.Application.Info.DirectoryPath & "\data\Fault.wav", 0, SND_ASYNC Or SND_LOOP)
 										m_soundfile = My.Application.Info.DirectoryPath & "\data\Fault.wav"
 									End If
 								End If
@@ -227,7 +224,7 @@ Partial Friend Class FrmMain
 			' muted.
 			If (bWarning = False) And (bremotefault = False) And (bVagiError = False) And (bcntfault = False) And (m_bError = False) And (g_bRemoteConnect = True) Then
 				If m_soundfile <> "" Then
-					PlaySound(0, 0, 1)
+					PlaySound(0, 0, SND_ASYNC)
 				End If
 				m_soundfile = ""
 				m_soundstat = ClsLanrorexFire.DEVSTAT.DEVSTAT_NORMAL
@@ -259,7 +256,7 @@ Partial Friend Class FrmMain
 				FrmHistory.CmdExcel.Enabled = False
 				FrmHistory.CmdPrint.Enabled = False
 				If FrmHistory.Visible = True Then
-					VB6.ShowForm(FrmHistory, 0, Me)
+					VB6.ShowForm(FrmHistory, VB6.FormShowConstants.Modeless, Me)
 					FrmHistory.addlog(objSyslog)
 					objSyslog = Nothing
 				End If

@@ -83,8 +83,7 @@ Partial Friend Class FrmMain
             BGPic.Width = ModProject.g_CurZone.Width * m_ratearr(m_rate) - 4
             BGPic.Height = ModProject.g_CurZone.Height * m_ratearr(m_rate) - 4
 
-            Dim CurZone As New ClsZone
-            CurZone = ModProject.g_CurZone
+            Dim CurZone As ClsZone = ModProject.g_CurZone
 
             BGPic.Left = 0
             BGPic.Top = 0

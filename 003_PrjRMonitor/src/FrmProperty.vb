@@ -14,7 +14,7 @@ Friend Class FrmProperty
                 ' Release. The address is DeviceNumber followed by the type ID padded to two
                 ' digits, so type 5 gives "05". A controller ID outside 0 to 255 makes CByte
                 ' throw, and the Catch then says the command failed and skips ListNoteOut.
-                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 2) Then
+                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_ISOLATION) Then
                     ' timecount is reset only when a command was actually sent.
                     FrmMain.timecount = 0
                 Else
@@ -32,7 +32,7 @@ Friend Class FrmProperty
             Call mainformchange()
             VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, FrmMain)
             If FrmMain.m_bconfirmok Then
-                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 3) Then
+                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_RELEASEISO) Then
                     FrmMain.timecount = 0
                 Else
                     MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
@@ -49,7 +49,7 @@ Friend Class FrmProperty
             Call mainformchange()
             VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, FrmMain)
             If FrmMain.m_bconfirmok Then
-                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 0) Then
+                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_START) Then
                     FrmMain.timecount = 0
                 Else
                     MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
@@ -66,7 +66,7 @@ Friend Class FrmProperty
             Call mainformchange()
             VB6.ShowForm(FrmConfirm, VB6.FormShowConstants.Modal, FrmMain)
             If FrmMain.m_bconfirmok Then
-                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), 1) Then
+                If g_FireApi.SetDeviceState(CByte(m_dev.controllerid), m_dev.DeviceNumber + VB6.Format(m_dev.DeviceTypeID, "00"), ClsLanrorexFire.DEVOPT.DEVOPT_STOP) Then
                     FrmMain.timecount = 0
                 Else
                     MsgBox("Command failed!", MsgBoxStyle.OkOnly, "Information")
@@ -92,7 +92,7 @@ Friend Class FrmProperty
             .TextOneCode.Text = CStr(m_dev.OneCode)
             .TextLoop.Text = CStr(m_dev.LoopNumber)
             .TextZone.Text = CStr(m_dev.ZoneNumber)
-            If m_dev.ControllerType = 200 And (m_dev.stat And 128) Then
+            If m_dev.ControllerType = 200 And (m_dev.stat And ClsLanrorexFire.DEVSTAT.DEVSTAT_SWITCH) Then
             End If
             .TextStatus.Text = GetStatus(m_dev.stat, CByte(m_dev.DeviceTypeID), m_dev.ControllerType)
         End With

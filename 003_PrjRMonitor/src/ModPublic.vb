@@ -366,26 +366,25 @@ Enderr:
 
     Public Sub Main_Renamed()
         FrmMain.Show()
-        ' The main form is shown first so that it can own the login form, which is shown modeless
-        ' (0).
-        VB6.ShowForm(FrmLogin, 0, FrmMain)
+        ' The main form is shown first so that it can own the login form, which is shown modeless.
+        VB6.ShowForm(FrmLogin, VB6.FormShowConstants.Modeless, FrmMain)
     End Sub
 
     '对字符串加前置零的函数(左补零)
     Public Function MakeupZero(ByRef str_Renamed As String, Optional ByRef Char_Renamed As String = "0", _
     Optional ByRef Length As Integer = 2, Optional ByRef direction As Integer = 1) As String
         On Error GoTo Enderr
-        Dim i As New String(Char_Renamed, Length)
+        Dim padding As New String(Char_Renamed, Length)
         If direction = 1 Then
             ' If str is as long as Length or longer, no padding is added and str is kept whole.
-            MakeupZero = VB.Left(i, Math.Max(0, Length - Len(str_Renamed))) & str_Renamed
+            MakeupZero = VB.Left(padding, Math.Max(0, Length - Len(str_Renamed))) & str_Renamed
         Else
-            MakeupZero = str_Renamed & VB.Right(i, Math.Max(0, Length - Len(str_Renamed)))
+            MakeupZero = str_Renamed & VB.Right(padding, Math.Max(0, Length - Len(str_Renamed)))
         End If
         Exit Function
 
 Enderr:
-        MakeupZero = i
+        MakeupZero = padding
     End Function
 
     Function FindStar(ByVal deviceNumber As String) As Boolean
