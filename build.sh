@@ -13,9 +13,9 @@ if [ -n "$need" ]; then
   $SUDO apt-get update
   DEBIAN_FRONTEND=noninteractive $SUDO apt-get install -y $need
 fi
-for p in 002_BraveNor/src/BraveNor.csproj 001_VelteBex/src/VelteBex.csproj \
+for p in 002_BraveNor/src/BraveNor.csproj VelteBex/src/VelteBex.csproj \
          003_PrjRMonitor/src/PrjRMonitor.vbproj stubs/*/*.??proj \
-         001_VelteBex/example/*.csproj 001_VelteBex/tests/*.csproj \
+         VelteBex/example/*.csproj VelteBex/tests/*.csproj \
          002_BraveNor/tests/*.csproj 003_PrjRMonitor/tests/*.vbproj; do
   dotnet build -nologo -v q "$p"
 done
