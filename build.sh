@@ -13,10 +13,10 @@ if [ -n "$need" ]; then
   $SUDO apt-get update
   DEBIAN_FRONTEND=noninteractive $SUDO apt-get install -y $need
 fi
-for p in 002_BraveNor/src/BraveNor.csproj VelteBex/src/VelteBex.csproj \
+for p in BraveNor/src/BraveNor.csproj VelteBex/src/VelteBex.csproj \
          003_PrjRMonitor/src/PrjRMonitor.vbproj stubs/*/*.??proj \
          VelteBex/example/*.csproj VelteBex/tests/*.csproj \
-         002_BraveNor/tests/*.csproj 003_PrjRMonitor/tests/*.vbproj; do
+         BraveNor/tests/*.csproj 003_PrjRMonitor/tests/*.vbproj; do
   dotnet build -nologo -v q "$p"
 done
 gcc -shared -fPIC -o stubs/winmm/libwinmm.so stubs/winmm/winmm.c

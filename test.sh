@@ -12,7 +12,7 @@ XUNIT=$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console
 export MONO_IOMAP=all
 passed=0; failed=0
 for t in VelteBex/tests/bin/Debug/net48/VelteBex.Tests.dll \
-         002_BraveNor/tests/bin/Debug/net48/BraveNor.Tests.dll \
+         BraveNor/tests/bin/Debug/net48/BraveNor.Tests.dll \
          003_PrjRMonitor/tests/bin/Debug/net48/PrjRMonitor.Tests.dll; do
   out=$(cd "$(dirname "$t")" && timeout 1200 xvfb-run -a mono --debug "$XUNIT" "$(basename "$t")" -noshadow -parallel none 2>&1 | grep -v "^PlaySound: ")
   echo "$out"
