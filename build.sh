@@ -14,12 +14,12 @@ if [ -n "$need" ]; then
   DEBIAN_FRONTEND=noninteractive $SUDO apt-get install -y $need
 fi
 for p in BraveNor/src/BraveNor.csproj VelteBex/src/VelteBex.csproj \
-         003_PrjRMonitor/src/PrjRMonitor.vbproj stubs/*/*.??proj \
+         PrjRMonitor/src/PrjRMonitor.vbproj stubs/*/*.??proj \
          VelteBex/example/*.csproj VelteBex/tests/*.csproj \
-         BraveNor/tests/*.csproj 003_PrjRMonitor/tests/*.vbproj; do
+         BraveNor/tests/*.csproj PrjRMonitor/tests/*.vbproj; do
   dotnet build -nologo -v q "$p"
 done
 gcc -shared -fPIC -o stubs/winmm/libwinmm.so stubs/winmm/winmm.c
-cp stubs/winmm/libwinmm.so 003_PrjRMonitor/tests/bin/Debug/net48/
+cp stubs/winmm/libwinmm.so PrjRMonitor/tests/bin/Debug/net48/
 cp stubs/winmm/libwinmm.so stubs/LanrorexFireApiCtl/bin/Debug/net48/LanrorexFireApiCtl.dll \
-   stubs/Excel/bin/Debug/net48/ExcelStandIn.dll 003_PrjRMonitor/src/bin/Debug/net48/
+   stubs/Excel/bin/Debug/net48/ExcelStandIn.dll PrjRMonitor/src/bin/Debug/net48/

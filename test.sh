@@ -13,7 +13,7 @@ export MONO_IOMAP=all
 passed=0; failed=0
 for t in VelteBex/tests/bin/Debug/net48/VelteBex.Tests.dll \
          BraveNor/tests/bin/Debug/net48/BraveNor.Tests.dll \
-         003_PrjRMonitor/tests/bin/Debug/net48/PrjRMonitor.Tests.dll; do
+         PrjRMonitor/tests/bin/Debug/net48/PrjRMonitor.Tests.dll; do
   out=$(cd "$(dirname "$t")" && timeout 1200 xvfb-run -a mono --debug "$XUNIT" "$(basename "$t")" -noshadow -parallel none 2>&1 | grep -v "^PlaySound: ")
   echo "$out"
   line=$(echo "$out" | grep -E "Total: [0-9]+" | tail -1)
